@@ -19,6 +19,7 @@ namespace Ralberen.TouchAndGestures {
     using System.Runtime.InteropServices;
     using System.Windows.Forms;
     using Exception = System.Exception;
+    using CustomEventArgs = Ralberen.Utilities.Objects.CustomEventArgs;
     
     [Guid("D2F8949F-852C-4455-9618-F2D4015786A9"), ProgId("Ralberen.TouchAndGestures.AddinModule")]
     public class AddinModule : ADXAddinModule
@@ -731,6 +732,9 @@ namespace Ralberen.TouchAndGestures {
 
         private void InitializeSolution()
         {
+            this.Activator = new Ralberen.Utilities.Licensing.Activator(base.ADXAppDomain.BaseDirectory, ProductName);
+            this.Activator.ErrorEvent += this.Activator_ErrorEvent;
+            this.Activator.LogEvent += this.Activator_LogEvent;
         }
 
         private bool IsLicensedProduct()
@@ -839,6 +843,14 @@ namespace Ralberen.TouchAndGestures {
                     }
                 }
             }
+        }
+
+        /// <summary>
+        /// Runs the Office command with the given idMso in the active explorer.
+        /// </summary>
+        internal void RibbonControlExecute(string idMso)
+        {
+            this.OutlookApp.ActiveExplorer().CommandBars.ExecuteMso(idMso);
         }
 
         private void OpenURL(string p)
@@ -1061,7 +1073,7 @@ namespace Ralberen.TouchAndGestures {
                 // stored.
                 if (_currentMailItem != null)
                 {
-                    Marshal.ReleaseComObject(_currentMailItem);
+                    Ralberen.Utilities.Functions.Kill(_currentMailItem);
                 }
                 _currentMailItem = value;
             }

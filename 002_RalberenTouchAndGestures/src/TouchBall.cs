@@ -8,7 +8,6 @@ using Microsoft.Office.Interop;
 using Microsoft.Office.Interop.Outlook;
 using System.Windows.Forms;
 using Ralberen.TouchAndGestures.Objects;
-using Ralberen.TouchAndGestures.Objects.WindowsApi;
 using AddinExpress;
 using AddinExpress.OL;
 using AddinExpress.MSO;

@@ -43,6 +43,10 @@ namespace Ralberen.TouchAndGestures.Controls
         public FlagOptions()
         {
             this.InitializeComponent();
+            this.chkReminderTime.CheckStateChanged += new EventHandler(this.chkReminderTime_CheckStateChanged);
+            this.cboFollowUp.EditValueChanged += new EventHandler(this.cboFollowUp_EditValueChanged);
+            this.DateEditDueDate.DateTimeChanged += new EventHandler(this.DateEditDueDate_DateTimeChanged);
+            this.DateEditReminderDate.DateTimeChanged += new EventHandler(this.DateEditReminderDate_DateTimeChanged);
         }
 
         #endregion

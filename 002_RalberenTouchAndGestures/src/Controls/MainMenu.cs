@@ -323,7 +323,7 @@ namespace Ralberen.TouchAndGestures.Controls
 
                 // AllCategories is released as a COM object once every button has been built from
                 // it.
-                Marshal.ReleaseComObject(categories);
+                Ralberen.Utilities.Functions.Kill(categories);
                 categories = null;
                 Cursor.Current = Cursors.Default;
             }
@@ -613,7 +613,7 @@ namespace Ralberen.TouchAndGestures.Controls
 
             // The store is released as a COM object on both the created and the
             // already-initialized paths.
-            Marshal.ReleaseComObject(myStore);
+            Ralberen.Utilities.Functions.Kill(myStore);
             myStore = null;
 
             return result;

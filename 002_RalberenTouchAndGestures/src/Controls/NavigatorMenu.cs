@@ -24,7 +24,7 @@ namespace Ralberen.TouchAndGestures.Controls
             // The radial menu is collapsed before the item action runs. The folder buttons and
             // Move To do not collapse it.
             NavigatorRadialMenu.Collapse(true);
-            ItemActions.Reply();
+            ItemActions.Forward();
         }
 
         void barButtonItemGoToTasks_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
@@ -68,7 +68,13 @@ namespace Ralberen.TouchAndGestures.Controls
         void barButtonItemReplyAll_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
         {
             NavigatorRadialMenu.Collapse(true);
-            ItemActions.Reply();
+            ItemActions.ReplyAll();
+        }
+
+        void barButtonItemOpen_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            NavigatorRadialMenu.Collapse(true);
+            ItemActions.OpenMessage();
         }
 
         void NavigatorRadialMenu_BeforePopup(object sender, CancelEventArgs e)
@@ -106,6 +112,7 @@ namespace Ralberen.TouchAndGestures.Controls
 			this.barButtonItemNew.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(barButtonItemNew_ItemClick);
 			this.barButtonItemReply.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(barButtonItemReply_ItemClick);
 			this.barButtonItemReplyAll.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(barButtonItemReplyAll_ItemClick);
+			this.barButtonItemOpen.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(barButtonItemOpen_ItemClick);
             Click += new EventHandler(RadialMenu_Click);
             NavigatorRadialMenu.BeforePopup += new CancelEventHandler(NavigatorRadialMenu_BeforePopup);
             NavigatorRadialMenu.Popup += new EventHandler(NavigatorRadialMenu_Popup);

@@ -105,7 +105,7 @@ namespace Ralberen.TouchAndGestures.Controls
         private void barCheckItemNextWeek_ItemClick(object sender, ItemClickEventArgs e)
         {
             // As with Mark Complete, the menu's check marks follow only a successful flag change.
-            if (ItemActions.FlagMessage(OlMarkInterval.olNextWeek))
+            if (ItemActions.FlagMessage(OlMarkInterval.olMarkNextWeek))
             {
                 EnableFlagButton(barCheckItemNextWeek);
             }
@@ -131,7 +131,7 @@ namespace Ralberen.TouchAndGestures.Controls
         /// </summary>
         private void barCheckItemNoDate_ItemClick(object sender, ItemClickEventArgs e)
         {
-            if (ItemActions.FlagMessage(OlMarkInterval.olNoDate))
+            if (ItemActions.FlagMessage(OlMarkInterval.olMarkNoDate))
             {
                 EnableFlagButton(barCheckItemNoDate);
             }
@@ -146,7 +146,7 @@ namespace Ralberen.TouchAndGestures.Controls
         /// </summary>
         private void barCheckItemThisWeek_ItemClick(object sender, ItemClickEventArgs e)
         {
-            if (ItemActions.FlagMessage(OlMarkInterval.olThisWeek))
+            if (ItemActions.FlagMessage(OlMarkInterval.olMarkThisWeek))
             {
                 EnableFlagButton(barCheckItemThisWeek);
             }
@@ -161,7 +161,7 @@ namespace Ralberen.TouchAndGestures.Controls
         /// </summary>
         private void barCheckItemToday_ItemClick(object sender, ItemClickEventArgs e)
         {
-            if (ItemActions.FlagMessage(OlMarkInterval.olToday))
+            if (ItemActions.FlagMessage(OlMarkInterval.olMarkToday))
             {
                 EnableFlagButton(barCheckItemToday);
             }
@@ -176,7 +176,7 @@ namespace Ralberen.TouchAndGestures.Controls
         /// </summary>
         private void barCheckItemTomorrow_ItemClick(object sender, ItemClickEventArgs e)
         {
-            if (ItemActions.FlagMessage(OlMarkInterval.olTomorrow))
+            if (ItemActions.FlagMessage(OlMarkInterval.olMarkTomorrow))
             {
                 EnableFlagButton(barCheckItemTomorrow);
             }
@@ -440,7 +440,7 @@ namespace Ralberen.TouchAndGestures.Controls
             {
                 // The runtime wrapper is released now rather than left for garbage collection.
                 // ReleaseComObject throws if the value is not a COM object.
-                Marshal.ReleaseComObject(allCategories);
+                Ralberen.Utilities.Functions.Kill(allCategories);
             }
             allCategories = null;
 
@@ -744,7 +744,7 @@ namespace Ralberen.TouchAndGestures.Controls
                 fetchedNewData = true;
             }
             // The store is released whether or not Categories was built from it.
-            Marshal.ReleaseComObject(storeObj);
+            Ralberen.Utilities.Functions.Kill(storeObj);
             storeObj = null;
 
             return fetchedNewData;

@@ -2,7 +2,6 @@ using System;
 using System.Collections;
 using System.Linq;
 using Microsoft.Office.Interop.Outlook;
-using Ralberen.Utilities.Extensions;
 using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
 using AddinExpress.OL;

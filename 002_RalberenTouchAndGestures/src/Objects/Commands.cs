@@ -13,13 +13,13 @@ namespace Ralberen.TouchAndGestures.Objects
         internal static void GoToDefaultFolder(OlDefaultFolders foldertype)
         {
             Folder oFolder;
-                    Microsoft.Office.Interop.Outlook.NameSpace ons =Ralberen.TouchAndGestures.Objects.AddinModule.CurrentInstance.OutlookAppObj.GetNamespace("MAPI");
+                    Microsoft.Office.Interop.Outlook.NameSpace ons =AddinModule.CurrentInstance.OutlookAppObj.GetNamespace("MAPI");
                     // The direct cast throws InvalidCastException if the returned folder object is
                     // not a Folder.
                     oFolder = (Folder) ons.GetDefaultFolder(foldertype);
                     // ActiveExplorer returns null when no Outlook explorer window is open, so the
                     // assignment below would then throw.
-                    Explorer objectExplorer = Ralberen.TouchAndGestures.Objects.AddinModule.CurrentInstance.OutlookAppObj.ActiveExplorer();
+                    Explorer objectExplorer = AddinModule.CurrentInstance.OutlookAppObj.ActiveExplorer();
                     objectExplorer.CurrentFolder = oFolder;
 
         }

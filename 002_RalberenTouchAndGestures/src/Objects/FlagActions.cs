@@ -54,7 +54,7 @@ namespace Ralberen.TouchAndGestures.Objects
                 returnValue = MarkAsComplete(curMessage);
                 // The selected item is a fresh COM reference obtained here, so it is released here
                 // once MarkAsComplete has saved it.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(curMessage);
+                Ralberen.Utilities.Functions.Kill(curMessage);
                 curMessage = null;
             }
             return returnValue;
@@ -117,7 +117,7 @@ namespace Ralberen.TouchAndGestures.Objects
                         }
                         if (curMessage != null)
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(curMessage);
+                            Ralberen.Utilities.Functions.Kill(curMessage);
                             curMessage = null;
                         }
                     }
@@ -139,7 +139,7 @@ namespace Ralberen.TouchAndGestures.Objects
                     }
                     if (curMessage != null)
                     {
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(curMessage);
+                        Ralberen.Utilities.Functions.Kill(curMessage);
                         curMessage = null;
                     }
                 }
@@ -286,7 +286,7 @@ namespace Ralberen.TouchAndGestures.Objects
 
             // PA came from message.PropertyAccessor in this method, so it is released here. This
             // happens even if the save failed.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(PA);
+            Ralberen.Utilities.Functions.Kill(PA);
             PA = null;
             returnValue = true;
             return returnValue;

@@ -108,7 +108,7 @@ namespace Ralberen.TouchAndGestures.Objects
                     // The flag text, interval and reminder come from user settings; the message is
                     // saved only after all three are set.
                     message.FlagRequest = AddinModule.CurrentInstance.UserSettings.QuickFlagRequestText;
-                    message.MarkAsTask(AddinModule.CurrentInstance.UserSettings.QuickFlagType);
+                    message.MarkAsTask((OlMarkInterval)AddinModule.CurrentInstance.UserSettings.QuickFlagType);
                     message.ReminderSet = AddinModule.CurrentInstance.UserSettings.QuickFlagSetReminder;
                     message.Save();
                     result = true;
@@ -149,7 +149,7 @@ namespace Ralberen.TouchAndGestures.Objects
                 // released, while the open inspector keeps the item alive.
                 MailItem objFwd = AddinModule.CurrentMailItem.Forward();
                 objFwd.Display(Missing.Value);
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objFwd);
+                Ralberen.Utilities.Functions.Kill(objFwd);
                 Cursor.Current = Cursors.Default;
             }
         }
@@ -179,7 +179,7 @@ namespace Ralberen.TouchAndGestures.Objects
                 {
                     result = false;
                 }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(myView);
+                Ralberen.Utilities.Functions.Kill(myView);
                 myView = null;
             }
             else
@@ -212,7 +212,7 @@ namespace Ralberen.TouchAndGestures.Objects
                 {
                     // exception eaten because we can't really do anything about it
                 }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(currentStore);
+                Ralberen.Utilities.Functions.Kill(currentStore);
                 currentStore = null;
             }
             else
@@ -256,7 +256,7 @@ namespace Ralberen.TouchAndGestures.Objects
                         testitem = currentSelection[1];
                         if (testitem != null)
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(testitem);
+                            Ralberen.Utilities.Functions.Kill(testitem);
                             testitem = null;
                         }
                     }
@@ -280,7 +280,7 @@ namespace Ralberen.TouchAndGestures.Objects
                             {
                                 result = false;
                             }
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(myItem);
+                            Ralberen.Utilities.Functions.Kill(myItem);
                             myItem = null;
                         }
                     }
@@ -415,7 +415,7 @@ namespace Ralberen.TouchAndGestures.Objects
             Cursor.Current = Cursors.WaitCursor;
             AppointmentItem myOlItem = (AppointmentItem)AddinModule.CurrentInstance.OutlookAppObj.CreateItem(OlItemType.olAppointmentItem);
             myOlItem.Display(Missing.Value);
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(myOlItem);
+            Ralberen.Utilities.Functions.Kill(myOlItem);
             Cursor.Current = Cursors.Default;
         }
         internal static void NewContact()
@@ -423,7 +423,7 @@ namespace Ralberen.TouchAndGestures.Objects
             Cursor.Current = Cursors.WaitCursor;
             ContactItem myOlItem = (ContactItem)AddinModule.CurrentInstance.OutlookAppObj.CreateItem(OlItemType.olContactItem);
             myOlItem.Display(Missing.Value);
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(myOlItem);
+            Ralberen.Utilities.Functions.Kill(myOlItem);
             Cursor.Current = Cursors.Default;
         }
         internal static void NewEmail()
@@ -431,7 +431,7 @@ namespace Ralberen.TouchAndGestures.Objects
             Cursor.Current = Cursors.WaitCursor;
             MailItem myOlItem = (MailItem)AddinModule.CurrentInstance.OutlookAppObj.CreateItem(OlItemType.olMailItem);
             myOlItem.Display(Missing.Value);
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(myOlItem);
+            Ralberen.Utilities.Functions.Kill(myOlItem);
             Cursor.Current = Cursors.Default;
 
         }
@@ -440,7 +440,7 @@ namespace Ralberen.TouchAndGestures.Objects
             Cursor.Current = Cursors.WaitCursor;
             TaskItem myOlItem = (TaskItem)AddinModule.CurrentInstance.OutlookAppObj.CreateItem(OlItemType.olTaskItem);
             myOlItem.Display(Missing.Value);
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(myOlItem);
+            Ralberen.Utilities.Functions.Kill(myOlItem);
             Cursor.Current = Cursors.Default;
         }
         /// <summary>
@@ -468,7 +468,7 @@ namespace Ralberen.TouchAndGestures.Objects
                 Cursor.Current = Cursors.WaitCursor;
                 MailItem replyMessage = AddinModule.CurrentMailItem.Reply();
                 replyMessage.Display(Missing.Value);
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(replyMessage);
+                Ralberen.Utilities.Functions.Kill(replyMessage);
                 Cursor.Current = Cursors.Default;
             }
         }
@@ -482,7 +482,7 @@ namespace Ralberen.TouchAndGestures.Objects
                 Cursor.Current = Cursors.WaitCursor;
                 MailItem replyAllMessage = AddinModule.CurrentMailItem.ReplyAll();
                 replyAllMessage.Display(Missing.Value);
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(replyAllMessage);
+                Ralberen.Utilities.Functions.Kill(replyAllMessage);
                 Cursor.Current = Cursors.Default;
             }
         }
