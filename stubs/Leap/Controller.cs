@@ -1,0 +1,34 @@
+// Stand-in for the Leap hand-tracking device's Controller: holds its listeners; no device is ever connected.
+using System;
+using System.Collections.Generic;
+
+namespace Leap
+{
+    public class Controller : IDisposable
+    {
+        private readonly List<Listener> listeners = new List<Listener>();
+
+        public bool AddListener(Listener listener)
+        {
+            if (listener == null || this.listeners.Contains(listener))
+                return false;
+            this.listeners.Add(listener);
+            listener.OnInit(this);
+            return true;
+        }
+
+        public bool RemoveListener(Listener listener)
+        {
+            if (!this.listeners.Remove(listener))
+                return false;
+            listener.OnExit(this);
+            return true;
+        }
+
+        public void Dispose()
+        {
+            foreach (Listener listener in this.listeners.ToArray())
+                this.RemoveListener(listener);
+        }
+    }
+}
