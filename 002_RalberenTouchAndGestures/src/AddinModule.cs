@@ -415,7 +415,7 @@ namespace Ralberen.TouchAndGestures {
                 Type type = thing.GetType();
                 // Reflection failures are swallowed and surface as a null return. Callers cannot
                 // tell a missing member from a null value.
-                return type.InvokeMember(propName, System.Reflection.BindingFlags.GetProperty | System.Reflection.BindingFlags.GetField | System.Reflection.BindingFlags.Public, null, thing, args);
+                return type.InvokeMember(propName, System.Reflection.BindingFlags.GetProperty | System.Reflection.BindingFlags.GetField | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.Instance, null, thing, args);
             }
             catch (SystemException)
             {

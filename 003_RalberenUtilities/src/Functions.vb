@@ -35,7 +35,7 @@ Public Module Functions
 
             ' Reads a public field or property by name. The empty array passes no arguments. A
             ' SystemException raises ErrorEvent and returns Nothing.
-            Return addinType.InvokeMember(propName, BindingFlags.Public Or BindingFlags.GetField Or BindingFlags.GetProperty, Nothing, addin, aryParams)
+            Return addinType.InvokeMember(propName, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.GetField Or BindingFlags.GetProperty, Nothing, addin, aryParams)
         Catch e As SystemException
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Functions.GetAddinProperty():", e))
             Return Nothing

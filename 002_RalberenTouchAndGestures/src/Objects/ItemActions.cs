@@ -318,7 +318,7 @@ namespace Ralberen.TouchAndGestures.Objects
          Type thingType = thing.GetType();
          return thingType.InvokeMember(propName,
              BindingFlags.GetProperty | BindingFlags.GetField |
-             BindingFlags.Public, null, thing, paramArray);
+             BindingFlags.Public | BindingFlags.Instance, null, thing, paramArray);
 
      }
      catch (SystemException)

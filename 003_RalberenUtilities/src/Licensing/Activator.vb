@@ -181,7 +181,7 @@ Public Class Activator
 
             Catch ex As Exception
                 RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Licensing.Activator.ActivateProduct():", ex))
-                MessageBox.Show("Error at Activator.ActivateProduct: " & ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Error at Activator.ActivateProduct: " & If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.ActivateProduct(Root):", ex))
@@ -230,9 +230,9 @@ Public Class Activator
             Catch ex As Exception
                 Cursor.Current = Cursors.Default
                 IsWSError = True
-                WSErrorDescription = ex.InnerException.ToString()
+                WSErrorDescription = If(ex.InnerException, ex).ToString()
                 RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Licensing.Activator.Deauthorize():", ex))
-                MessageBox.Show("Error at Activator.Deauthorize: " & ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Error at Activator.Deauthorize: " & If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End Try
             Cursor.Current = Cursors.Default
@@ -266,7 +266,7 @@ Public Class Activator
             End If
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.DecryptLicense():", ex))
-            MessageBox.Show(ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Try
@@ -298,7 +298,7 @@ Public Class Activator
             End If
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.DoesLicenseFileExist():", ex))
-            MessageBox.Show(ex.InnerException.ToString(), "Ralberen.Utilities.Activator.DoesLicenseFileExist: Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(If(ex.InnerException, ex).ToString(), "Ralberen.Utilities.Activator.DoesLicenseFileExist: Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return result
     End Function
@@ -326,7 +326,7 @@ Public Class Activator
             result = DateDiff(DateInterval.Day, Now, LicenseInfo.ActivationDate) + LicenseInfo.TrialLength
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.GetDaysRemainingInTrial():", ex))
-            MessageBox.Show("Error at Activator.GetDaysRemainingInTrial: " & ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error at Activator.GetDaysRemainingInTrial: " & If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         RaiseEvent LogEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.GetDaysRemainingInTrial(): Result = " + result.ToString))
         Return result
@@ -433,7 +433,7 @@ Public Class Activator
 
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.IsValidLicenseFile():", ex))
-            MessageBox.Show("Error validating license: " & ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error validating license: " & If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return result
     End Function
@@ -465,9 +465,9 @@ Public Class Activator
             result = l.GetLicenseInfo(LicenseKeyEntered, CustomerEmail, ProductName)
         Catch ex As Exception
             IsWSError = True
-            WSErrorDescription = ex.InnerException.ToString()
+            WSErrorDescription = If(ex.InnerException, ex).ToString()
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Licensing.Activator.CallWSGetLicenseInfo():", ex))
-            MessageBox.Show("Error at Activator.CallWSGetLicenseInfo: " & ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error at Activator.CallWSGetLicenseInfo: " & If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return result
     End Function
@@ -496,7 +496,7 @@ Public Class Activator
             fs = New IO.FileStream(AppinDirectory & "\appindata.dat", IO.FileMode.OpenOrCreate)
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.EncryptLicense():", ex))
-            MessageBox.Show(ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 
@@ -516,7 +516,7 @@ Public Class Activator
             Return True
         Catch ex As Exception
             RaiseEvent ErrorEvent(New Objects.CustomEventArgs("Ralberen.Utilities.Activator.EncryptLicense(2):", ex))
-            MessageBox.Show(ex.InnerException.ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(If(ex.InnerException, ex).ToString(), "Application Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             If fs IsNot Nothing Then fs.Close()
