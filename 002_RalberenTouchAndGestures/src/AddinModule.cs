@@ -187,7 +187,7 @@ namespace Ralberen.TouchAndGestures {
                         CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): Killing addin " + num.ToString() + "...");
                         // Releases each sister add-in object collected in LogEnvironmentDetails. A
                         // failure on one is logged and the loop moves on to the next.
-                        Marshal.ReleaseComObject(obj2);
+                        Ralberen.Utilities.Functions.Kill(obj2);
                         CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): Addin killed");
                     }
                     catch (Exception exception)
@@ -815,7 +815,7 @@ namespace Ralberen.TouchAndGestures {
                         }
                         // Only the COMAddIn wrapper is released here. Its Object, if it was added
                         // to LoadedSisterAddins, stays alive until the ribbon is built.
-                        Marshal.ReleaseComObject(iD);
+                        Ralberen.Utilities.Functions.Kill(iD);
                         iD = null;
                     }
                     catch (Exception exception)

@@ -9,7 +9,6 @@ using Ralberen.TouchAndGestures.Forms;
 using Ralberen.TouchAndGestures.Objects;
 using Ralberen.Utilities;
 using DevExpress.LookAndFeel;
-using DevExpress.Skins;
 using DevExpress.Utils;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;

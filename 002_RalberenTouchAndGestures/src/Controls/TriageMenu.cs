@@ -8,6 +8,7 @@ using Ralberen.TouchAndGestures.Objects;
 using Ralberen.Utilities;
 using DevExpress.Utils;
 using DevExpress.XtraBars;
+using DevExpress.XtraBars.Ribbon;
 using Ralberen.TouchAndGestures.Properties;
 using Microsoft.Office.Interop.Outlook;
 using Categories = Ralberen.TouchAndGestures.Objects.Categories;

@@ -1,7 +1,5 @@
 using System.Windows.Forms;
-using DevExpress.XtraBars.Ribbon.Internal;
 using DevExpress.XtraBars.Ribbon;
-using DevExpress.Utils.Internal;
 using System.Drawing;
 using DevExpress.XtraBars;
 
