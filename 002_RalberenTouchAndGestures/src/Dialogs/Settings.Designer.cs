@@ -150,7 +150,7 @@ namespace Ralberen.TouchAndGestures.Dialogs
             // 
             this.AcceptButton = this.cmdOK;
             this.CancelButton = this.cmdCancel;
-            this.ClientSize = new System.Drawing.Size(294, 396);
+            this.ClientSize = new System.Drawing.Size(294, 367);
             this.Controls.Add(this.chkShowDeleteConfirmation);
             this.Controls.Add(this.lblQuickCategory);
             this.Controls.Add(this.cboQuickCategory);
