@@ -682,6 +682,7 @@ namespace Ralberen.TouchAndGestures
                 Point location = new Point();
                 location.X = AddinModule.CurrentInstance.UserSettings.TouchPadX;
                 location.Y = AddinModule.CurrentInstance.UserSettings.TouchPadY;
+                this.StartPosition = FormStartPosition.Manual;
                 this.Location = location;
             }
             // Maps the stored layout to the form's own mode enum; any unknown stored value falls

@@ -27,7 +27,7 @@ namespace Microsoft.Office.Interop.Outlook
             EntryID = Guid.NewGuid().ToString("N");
             Subject = "";
             Body = "";
-            PropertyAccessor = new PropertyAccessor();
+            PropertyAccessor = new PropertyAccessor(this);
         }
 
         internal static object Create(Application application, OlItemType type, MAPIFolder parent)
@@ -307,10 +307,14 @@ namespace Microsoft.Office.Interop.Outlook
     /// <summary>An item's named properties, kept in memory.</summary>
     public class PropertyAccessor
     {
+        /// <summary>The to-do flags (PR_TODO_ITEM_FLAGS): 1 marks a mail as a task.</summary>
+        private const string ToDoItemFlags = "http://schemas.microsoft.com/mapi/proptag/0x0E2B0003";
         private readonly Dictionary<string, object> values = new Dictionary<string, object>();
+        private readonly OutlookItem item;
 
-        internal PropertyAccessor()
+        internal PropertyAccessor(OutlookItem item)
         {
+            this.item = item;
         }
 
         public object GetProperty(string SchemaName)
@@ -323,6 +327,8 @@ namespace Microsoft.Office.Interop.Outlook
         public void SetProperty(string SchemaName, object Value)
         {
             values[SchemaName] = Value;
+            var mail = item as MailItem;
+            if (SchemaName == ToDoItemFlags && Equals(Value, 1) && mail != null && mail.FlagStatus == OlFlagStatus.olNoFlag) mail.FlagStatus = OlFlagStatus.olFlagMarked;
         }
     }
 

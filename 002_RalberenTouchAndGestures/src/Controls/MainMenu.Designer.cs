@@ -166,7 +166,8 @@ namespace Ralberen.TouchAndGestures.Controls
             new DevExpress.XtraBars.LinkPersistInfo(this.barCheckItemThisWeek),
             new DevExpress.XtraBars.LinkPersistInfo(this.barCheckItemNextWeek),
             new DevExpress.XtraBars.LinkPersistInfo(this.barCheckItemNoDate),
-            new DevExpress.XtraBars.LinkPersistInfo(this.barCheckItemMarkComplete)});
+            new DevExpress.XtraBars.LinkPersistInfo(this.barCheckItemMarkComplete),
+            new DevExpress.XtraBars.LinkPersistInfo(this.barButtonItemFlagCustom, true)});
             this.barSubItemFlags.Name = "barSubItemFlags";
             this.barSubItemFlags.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large;
             // 

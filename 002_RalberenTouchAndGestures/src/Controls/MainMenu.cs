@@ -304,11 +304,13 @@ namespace Ralberen.TouchAndGestures.Controls
                         innerCount++;
                         ix++;
 
-                        // An iteration that makes a "More" submenu adds no category button. The
-                        // returned submenu becomes the parent for the following buttons.
+                        // An iteration that makes a "More" submenu adds no category button, so the
+                        // same category is taken again as the first button of the returned submenu,
+                        // which becomes the parent for the following buttons.
                         if (createMoreMenu)
                         {
                             barParentButton = AddMoreCategoriesMenuButton(barParentButton);
+                            j--;
                         }
                         else
                         {

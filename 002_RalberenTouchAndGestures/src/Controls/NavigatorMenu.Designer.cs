@@ -225,6 +225,7 @@ namespace Ralberen.TouchAndGestures.Controls
             this.NavigatorRadialMenu.ItemLinks.Add(this.barButtonItemReply);
             this.NavigatorRadialMenu.ItemLinks.Add(this.barButtonItemReplyAll);
             this.NavigatorRadialMenu.ItemLinks.Add(this.barButtonItemForward);
+            this.NavigatorRadialMenu.ItemLinks.Add(this.barButtonItemOpen);
             this.NavigatorRadialMenu.MenuColor = System.Drawing.Color.Maroon;
             this.NavigatorRadialMenu.MenuRadius = 250;
             this.NavigatorRadialMenu.Name = "NavigatorRadialMenu";

@@ -422,8 +422,9 @@ namespace Ralberen.TouchAndGestures.Controls
                     if (remainingCategories)
                     {
                         // Buttons that follow go into the new submenu, so each further page hangs
-                        // inside the one before it.
+                        // inside the one before it; this pass's category is taken again there.
                         parentButton = AddMoreCategoriesMenuButton(parentButton);
+                        i--;
                     }
                     else
                     {

@@ -31,7 +31,7 @@ namespace Ralberen.TouchAndGestures.Objects
         }
         internal static void PreviousFolder()
         {
-            AddinModule.CurrentInstance.RibbonControlExecute("NavForward");
+            AddinModule.CurrentInstance.RibbonControlExecute("NavBack");
         }
    }
 }

@@ -292,8 +292,8 @@ namespace Ralberen.TouchAndGestures.Objects
             return returnValue;
         }
         /// <summary>
-        /// Reports only None, Complete, Today or Tomorrow. Any other flagged due date falls through
-        /// to None.
+        /// Reports None, Complete, No Date, Today, Tomorrow, This Week or Next Week (weeks start on
+        /// Monday). Any other flagged due date falls through to None.
         /// </summary>
         internal static FlagTypes GetFlagType(Outlook.MailItem message)
         {
@@ -318,6 +318,18 @@ namespace Ralberen.TouchAndGestures.Objects
                     Microsoft.VisualBasic.FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1) ==
                 -1)
                 return FlagTypes.Tomorrow;
+
+            // no date
+            if (message.TaskDueDate == new DateTime(4501, 1, 1))
+                return FlagTypes.NoDate;
+
+            // this week, next week
+            long weeks = Microsoft.VisualBasic.DateAndTime.DateDiff(Microsoft.VisualBasic.DateInterval.WeekOfYear,
+                    System.DateTime.Today, message.TaskDueDate, Microsoft.VisualBasic.FirstDayOfWeek.Monday);
+            if (weeks == 0)
+                return FlagTypes.ThisWeek;
+            if (weeks == 1)
+                return FlagTypes.NextWeek;
 
             return flagType;
         }
