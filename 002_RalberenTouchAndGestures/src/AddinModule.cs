@@ -883,7 +883,7 @@ namespace Ralberen.TouchAndGestures {
             bool flag = MessageBox.Show(null, "Would you like to add details (e.g. error messages, screenshots, steps to reproduce a bug, etc.) to the support email?  Click Yes to edit the email, or click No to send the email automatically.", "Edit Support Email?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes;
             to = Ralberen.TouchAndGestures.Properties.Settings.Default.SupportEmail;
             this.Logger.TraceThis(TraceLevel.Info, "AddinModule.SendTraceLog(): Sending trace log...");
-            string str2 = base.ADXAppDomain.BaseDirectory + "Ralberen.TouchAndGestures.config";
+            string str2 = System.IO.Path.Combine(base.ADXAppDomain.BaseDirectory, "Ralberen.TouchAndGestures.config");
 
             this.Logger.TraceThis(TraceLevel.Info, string.Format("Ralberen.TouchAndGestures.AddinModule.SendTraceLog(): Adding settings file from {0}...", str2));
             try
