@@ -81,8 +81,9 @@ Public Class RecipientsTextBox
                 OldValue = ""
                 Exit Property
             End If
-            ' An empty array leaves the text unchanged; two or more entries are always joined
-            ' with ";", whatever AddressDelimiter is.
+            ' An empty array leaves the text unchanged; two or more entries are joined with the
+            ' delimiter that AddressDilimiterType names, also before Load sets AddressDelimiter.
+            Dim delimiter As String = If(AddressDilimiterType = AddressDelimiterTypes.SemiColon, ";", ",")
             If value.Length <> 0 Then
                 If value.Length = 1 Then
                     If RecipientsText = "" Then
@@ -92,9 +93,9 @@ Public Class RecipientsTextBox
                     End If
                 Else
                     If RichTextBox1.Text = "" Then
-                        RichTextBox1.Text = Join(value, ";")
+                        RichTextBox1.Text = Join(value, delimiter)
                     Else
-                        RichTextBox1.Text = Join(value, ";")
+                        RichTextBox1.Text = Join(value, delimiter)
                     End If
                 End If
             End If
@@ -255,6 +256,8 @@ Public Class RecipientsTextBox
     End Sub
     Private Sub LoadRecipients(ResolvedByDefault As Boolean)
         RecipientsCollection = New Collection
+        ' An empty text loads no recipient.
+        If RecipientsText = "" Then Exit Sub
 
         Dim RecipientsArray() As String = Split(RecipientsText, AddressDelimiter)
         Dim Recipient As Recipient

@@ -673,10 +673,9 @@ namespace Ralberen.TouchAndGestures
                 AddinModule.CurrentInstance.ResetTouchBarLayout = false;
             }
 
-            // A zero in either coordinate counts as "no saved position" and the designer's
-            // CenterScreen placement is kept; for example (0, 250) is ignored even though it is a
-            // valid screen point.
-            if (AddinModule.CurrentInstance.UserSettings.TouchPadX != 0 &&
+            // Only (0, 0) counts as "no saved position", where the designer's CenterScreen
+            // placement is kept; (0, 250) is restored.
+            if (AddinModule.CurrentInstance.UserSettings.TouchPadX != 0 ||
                 AddinModule.CurrentInstance.UserSettings.TouchPadY != 0)
             {
                 Point location = new Point();

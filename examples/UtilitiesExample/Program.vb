@@ -14,8 +14,10 @@ Module Program
 
         Application.EnableVisualStyles()
         Dim activated = activator.ActivateProduct()
+        ' The licence-file check sets ActivationState, so it runs before the state is read.
+        Dim validLicenseFile = activator.IsValidLicenseFile()
         Dim report = String.Format("Activated: {0}{3}Activation state: {1}{3}Licence file valid: {2}{3}Trace log: {4}",
-                                   activated, activator.ActivationState, activator.IsValidLicenseFile(), Environment.NewLine, log.FilePath & log.FileName)
+                                   activated, activator.ActivationState, validLicenseFile, Environment.NewLine, log.FilePath & log.FileName)
         Console.WriteLine(report)
         MessageBox.Show(report, "Utilities Example")
     End Sub

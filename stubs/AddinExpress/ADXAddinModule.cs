@@ -1,6 +1,5 @@
 // Stand-in for Add-in Express's add-in module (AddinExpress.MSO): the component a host loads, with its start-up and shutdown events.
 using System;
-using System.Collections.Generic;
 using System.ComponentModel;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
@@ -19,7 +18,6 @@ namespace AddinExpress.MSO
     public class ADXAddinModule : Component
     {
         private static ADXAddinModule current;
-        private static readonly List<Type> registered = new List<Type>();
         private IContainer container;
 
         public ADXAddinModule()
@@ -29,9 +27,6 @@ namespace AddinExpress.MSO
 
         /// <summary>The module made last in this process.</summary>
         public static ADXAddinModule CurrentInstance { get { return current; } }
-
-        /// <summary>The module types registered with the host (ADXRegister), in order.</summary>
-        public static IList<Type> RegisteredModules { get { return registered.AsReadOnly(); } }
 
         public event ADXEvents_EventHandler AddinInitialize;
         public event ADXEvents_EventHandler AddinStartupComplete;
@@ -80,14 +75,13 @@ namespace AddinExpress.MSO
             return attributes.Length > 0 ? ((ProgIdAttribute)attributes[0]).Value : GetType().FullName;
         }
 
+        // The stand-in host loads modules itself (ADXHost.Load), so there is no registration to keep.
         public static void ADXRegister(Type t)
         {
-            if (!registered.Contains(t)) registered.Add(t);
         }
 
         public static void ADXUnregister(Type t)
         {
-            registered.Remove(t);
         }
 
         /// <summary>The container holding the module's ribbon, backstage and event components.</summary>

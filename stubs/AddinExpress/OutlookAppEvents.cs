@@ -83,11 +83,8 @@ namespace AddinExpress.OL
 
         public List<ADXOlFormsCollectionItem> Items { get; } = new List<ADXOlFormsCollectionItem>();
 
-        public ADXAddinModule Owner { get; private set; }
-
         public void SetOwner(ADXAddinModule owner)
         {
-            Owner = owner;
         }
     }
 

@@ -285,8 +285,9 @@ namespace DevExpress.XtraBars
         {
             if (Manager == null || !Manager.Initialized)
                 return;
+            // A bar draws its items in the default 8.25 pt font, not in the larger font of a tool strip.
             if (strip == null)
-                strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Tag = this };
+                strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Font = Control.DefaultFont, Tag = this };
 
             strip.SuspendLayout();
             foreach (ToolStripItem old in strip.Items)

@@ -13,16 +13,12 @@ namespace Leap
             if (listener == null || this.listeners.Contains(listener))
                 return false;
             this.listeners.Add(listener);
-            listener.OnInit(this);
             return true;
         }
 
         public bool RemoveListener(Listener listener)
         {
-            if (!this.listeners.Remove(listener))
-                return false;
-            listener.OnExit(this);
-            return true;
+            return this.listeners.Remove(listener);
         }
 
         public void Dispose()

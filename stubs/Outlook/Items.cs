@@ -376,8 +376,6 @@ namespace Microsoft.Office.Interop.Outlook
 
         public string DisplayName { get; set; }
 
-        public int Size { get { return Content.Length; } }
-
         internal byte[] Content { get; private set; }
 
         public override string ToString()

@@ -10,7 +10,8 @@ Public Class RecipientsTextBoxTests
     Public Sub TextBecomesRecipientsOnLoadAndAfterAnEdit(type As RecipientsTextBox.AddressDelimiterTypes, d As String)
         Using f As New Form, box As New RecipientsTextBox With {.AddressDilimiterType = type}
             f.Controls.Add(box)
-            AddHandler f.Load, Sub() box.RecipientsText = $"ann@x.com{d} Bob "
+            Assert.Equal($"ann@x.com{d}Bob", New RecipientsTextBox With {.AddressDilimiterType = type, .Recipients = {"ann@x.com", "Bob"}}.RecipientsText)
+            AddHandler f.Load, Sub() box.Recipients = {"ann@x.com", " Bob "}
             f.Show()
             Assert.Equal("ann@x.com True |Bob True ", Listed(box))
             f.ValidateChildren()
@@ -45,6 +46,10 @@ Public Class RecipientsTextBoxTests
             f.ValidateChildren()
             Assert.Null(box.RecipientsCollection)
             Assert.True(box.Resolved)
+            box.Recipients = {"Bob"}
+            box.RecipientsText = ""
+            f.ValidateChildren()
+            Assert.Empty(box.RecipientsCollection)
         End Using
     End Sub
 

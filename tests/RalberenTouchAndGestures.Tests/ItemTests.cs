@@ -109,13 +109,14 @@ namespace Ralberen.TouchAndGestures.Tests
                 host.Select(host.Mail(1));
                 Assert.Equal(new[] { "Invalid Category" }, Host.Answer(() => Click(ball, "cmdQuickCategory"), Host.Reply(DialogResult.OK)));
                 Assert.Null(host.Mail(1).Categories);
+                host.Mail(1).Categories = "Homework, Workshop";
                 host.Module.UserSettings.QuickCategory = "Work";
                 Click(ball, "cmdQuickCategory");
                 host.Module.UserSettings.QuickCategory = "Personal";
                 Click(ball, "barLBSwitch");
                 Click(ball, "barLBQuickCategory");
                 Click(ball, "barLBQuickCategory");
-                Assert.Equal("Work, Personal", host.Mail(1).Categories);
+                Assert.Equal("Homework, Workshop, Work, Personal", host.Mail(1).Categories);
             }
         }
 

@@ -14,7 +14,7 @@ using Xunit;
 
 namespace Ralberen.TouchAndGestures.Tests
 {
-    /// <summary>A7 the main menu and the Do wheel, A9 the ball's layout, and the rules under them.</summary>
+    /// <summary>The main menu and the Do wheel, the ball's layouts, and the rules under them.</summary>
     public class MenuTests
     {
         private static readonly string[] Flags = { "Today", "Tomorrow", "ThisWeek", "NextWeek", "NoDate", "MarkComplete" };
@@ -52,17 +52,18 @@ namespace Ralberen.TouchAndGestures.Tests
         }
 
         // Toggles categories and flags the mail from a menu; both menus hold the same items.
+        // "Gone" is on the mail but not in the store's list; "Plain" has no colour, so no icon.
         private static void CategoriesAndFlags(object menu, MailItem mail)
         {
-            mail.Categories = "Personal";
+            mail.Categories = "Gone, Personal";
             var categories = Open(menu, "barSubItemCategories");
-            Assert.Equal(new[] { "Personal", "Work" }, categories.Select(c => c.Caption));
-            Assert.True(((BarCheckItem)categories[0]).Checked);
+            Assert.Equal(new[] { "Clear All Categories", "Personal", "Plain", "Work" }, categories.Select(c => c.Caption));
+            Assert.True(((BarCheckItem)categories[1]).Checked);
+            categories[2].PerformClick();
+            Assert.Equal("Personal, Plain", mail.Categories);
             categories[1].PerformClick();
-            Assert.Equal("Personal, Work", mail.Categories);
-            categories[0].PerformClick();
-            Assert.Equal("Work", mail.Categories);
-            Click(menu, "barButtonItemClearCategories");
+            Assert.Equal("Plain", mail.Categories);
+            Open(menu, "barSubItemCategories").Single(c => c.Caption == "Clear All Categories").PerformClick();
             Assert.Null(mail.Categories);
             Click(menu, "barCheckItemTomorrow");
             Assert.Equal(OlFlagStatus.olFlagMarked, mail.FlagStatus);
@@ -80,6 +81,7 @@ namespace Ralberen.TouchAndGestures.Tests
             {
                 var ball = host.OpenBall();
                 var menu = Host.Field<MainMenu>(ball, "mainMenu1");
+                host.Outlook.Session.Categories.Add("Plain", OlCategoryColor.olCategoryColorNone);
                 var mail = host.Mail(1);
                 host.Select(mail);
                 Click(menu);
@@ -134,7 +136,7 @@ namespace Ralberen.TouchAndGestures.Tests
                 host.Select(mail);
                 Click(ball, "barLBDo");
                 // Eight fit on the menu.
-                Assert.Equal(new[] { "Work", "C01", "C02", "C03", "C04", "C05", "C06", "Personal" }, Open(menu, "barSubItemCategories").Select(c => c.Caption));
+                Assert.Equal(new[] { "Clear All Categories", "Work", "C01", "C02", "C03", "C04", "C05", "C06", "Personal" }, Open(menu, "barSubItemCategories").Select(c => c.Caption));
                 for (int i = 6; i < 15; i++)
                     host.Outlook.Session.Categories.Add(names[i], OlCategoryColor.olCategoryColorBlue);
                 var shown = new List<string>();
@@ -144,7 +146,7 @@ namespace Ralberen.TouchAndGestures.Tests
                     shown.AddRange(page.OfType<BarCheckItem>().Select(c => c.Caption));
                     if (!(page.Last() is BarSubItem more))
                         break;
-                    Assert.Equal(new[] { 8, 7 }, new[] { page.Length, page.OfType<BarCheckItem>().Count() });
+                    Assert.Equal(7, page.OfType<BarCheckItem>().Count());
                     Assert.Equal("More", more.Caption);
                     page = Open(more);
                 }
@@ -182,14 +184,19 @@ namespace Ralberen.TouchAndGestures.Tests
             }
         }
 
-        // The bar items shown in the TouchBar.
-        private static string[] OnBar(TouchBall ball)
+        // The tool strip that shows the TouchBar.
+        private static ToolStrip Strip(TouchBall ball)
         {
             var bar = Host.Field<Bar>(ball, "TouchBar");
             Func<Control, IEnumerable<Control>> all = null;
             all = c => new[] { c }.Concat(c.Controls.Cast<Control>().SelectMany(all));
-            return all(ball).OfType<ToolStrip>().Single(s => s.Tag == bar).Items.Cast<ToolStripItem>()
-                .Select(i => i.Tag).OfType<BarItem>().Select(i => i.Name).ToArray();
+            return all(ball).OfType<ToolStrip>().Single(s => s.Tag == bar);
+        }
+
+        // The bar items shown in the TouchBar.
+        private static string[] OnBar(TouchBall ball)
+        {
+            return Strip(ball).Items.Cast<ToolStripItem>().Select(i => i.Tag).OfType<BarItem>().Select(i => i.Name).ToArray();
         }
 
         [Fact]
@@ -204,6 +211,12 @@ namespace Ralberen.TouchAndGestures.Tests
                 Assert.True(Host.Field<Bar>(ball, "TouchBar").Visible);
                 Assert.Equal(new Size(459, 89), ball.Size);
                 Assert.Equal(1, Saved("LastLayoutMode"));
+                // Each item of the horizontal bar shows inside the form, below the title bar.
+                var strip = Strip(ball);
+                var origin = ball.PointToClient(strip.PointToScreen(Point.Empty));
+                var room = Rectangle.FromLTRB(0, Host.Field<Control>(ball, "radTitleBar1").Bottom, ball.ClientSize.Width, ball.ClientSize.Height);
+                foreach (ToolStripItem item in strip.Items)
+                    Assert.True(room.Contains(new Rectangle(item.Bounds.Location + (Size)origin, item.Bounds.Size)), item.Text);
                 Click(ball, "barLBSwitchTouchPadLayout");
                 Assert.Equal(new Size(58, 569), ball.Size);
                 Assert.Equal(2, Saved("LastLayoutMode"));

@@ -37,14 +37,15 @@ namespace Ralberen.TouchAndGestures.Tests
                 Assert.Equal(new Point(210, 120), ball.Location);
                 Assert.Equal(0.8, ball.Opacity, 2);
                 Assert.Equal("Mail 2", AddinModule.CurrentMailItem.Subject);
-                ball.Location = new Point(230, 140);
+                // Only (0, 0) means no saved position.
+                ball.Location = new Point(0, 250);
                 host.Button("Touch Ball").PerformClick();
                 Assert.True(ball.IsDisposed);
                 Assert.Null(host.Module.TouchBallForm);
-                Assert.Equal(230, Saved("TouchPadX"));
-                Assert.Equal(140, Saved("TouchPadY"));
+                Assert.Equal(0, Saved("TouchPadX"));
+                Assert.Equal(250, Saved("TouchPadY"));
                 ball = host.OpenBall();
-                Assert.Equal(new Point(230, 140), ball.Location);
+                Assert.Equal(new Point(0, 250), ball.Location);
                 ball.Close();
                 Assert.False(host.Button("Touch Ball").Pressed);
                 Assert.Null(host.Module.TouchBallForm);

@@ -249,6 +249,9 @@ namespace Ralberen.TouchAndGestures.Controls
                     MyCategories = null;
                 }
 
+                // Clear All Categories heads the sub menu on every build.
+                barSubItemCategories.AddItems(barButtonItemClearCategories);
+
                 // LoadCategories returns true only when it created MyCategories, so buttons are
                 // built only on first use or right after the reset above.
                 if (!LoadCategories()) return;
@@ -404,14 +407,13 @@ namespace Ralberen.TouchAndGestures.Controls
             barButtonItem.Caption = category.Name;
             // The icon is looked up by key, e.g. a ColorName of "Red" finds "Red.ico".
             var iconIndex = imageList1.Images.IndexOfKey(category.ColorName + ".ico");
-            // Only a category whose colour has an icon gets a Name and the ApplyCategory_ItemClick
-            // handler. Without an icon the button shows but has no click handler.
+            // Only the image depends on the icon; every category button applies or removes its category.
             if (iconIndex != -1)
             {
                 barButtonItem.ImageIndex = iconIndex;
-                barButtonItem.Name = "barButtonItemCat" + CategoryButtonsCount;
-                barButtonItem.ItemClick += (ApplyCategory_ItemClick);
             }
+            barButtonItem.Name = "barButtonItemCat" + CategoryButtonsCount;
+            barButtonItem.ItemClick += (ApplyCategory_ItemClick);
 
             // Runtime ids start at 101, above every designer id (the highest is 61, MaxItemId 62).
             barButtonItem.Id = 100 + CategoryButtonsCount;

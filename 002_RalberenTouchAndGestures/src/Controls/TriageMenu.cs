@@ -354,6 +354,9 @@ namespace Ralberen.TouchAndGestures.Controls
 
             #endregion
 
+            // Clear All Categories heads the sub menu on every build.
+            barSubItemCategories.AddItems(barButtonItemClearCategories);
+
             // LoadCategories returns false when MyCategories already exists, as well as when no
             // folder or store is found. The menu is built only from freshly loaded data.
             if (!LoadCategories())
@@ -441,7 +444,6 @@ namespace Ralberen.TouchAndGestures.Controls
             if (allCategories != null)
             {
                 // The runtime wrapper is released now rather than left for garbage collection.
-                // ReleaseComObject throws if the value is not a COM object.
                 Ralberen.Utilities.Functions.Kill(allCategories);
             }
             allCategories = null;
@@ -504,14 +506,14 @@ namespace Ralberen.TouchAndGestures.Controls
             // match the category color to nearest available icon color
             int iconPosition = imageList1.Images.IndexOfKey((category.ColorName + ".ico"));
             // The icon key is the colour name plus ".ico", so "DarkRed" finds "DarkRed.ico" at
-            // index 22. A category without a matching key gets no image, name or click handler, so
-            // clicking its button does nothing.
+            // index 22. A category without a matching key gets no image, but still its name and
+            // click handler.
             if (iconPosition != -1)
             {
                 newButton.ImageIndex = iconPosition;
-                newButton.Name = "barButtonItemCat" + CategoryButtonsCount;
-                newButton.ItemClick += ApplyCategory_ItemClick;
             }
+            newButton.Name = "barButtonItemCat" + CategoryButtonsCount;
+            newButton.ItemClick += ApplyCategory_ItemClick;
 
             // Dynamic Ids start at 101, above the designer's Ids, which go up to 58 (MaxItemId
             // 59).

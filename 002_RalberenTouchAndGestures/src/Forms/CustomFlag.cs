@@ -14,8 +14,13 @@ namespace Ralberen.TouchAndGestures.Forms
             InitializeComponent();
             // Checking the reminder box starts the reminder at the time the dialog opened.
             this.flagOptions1.CurrentDate = DateTime.Now;
-            this.flagOptions1.SetCalendarDate += (focusedDate, selectedDate) => this.flagOptions1.DateEditStartDate.DateTime = selectedDate;
+            this.flagOptions1.SetCalendarDate += new Controls.FlagOptions.SetCalendarDateEventHandler(flagOptions1_SetCalendarDate);
             this.flagOptions1.SetFlagOptionsControlValues(AddinModule.CurrentMailItem);
+        }
+
+        private void flagOptions1_SetCalendarDate(DateTime FocusedDate, DateTime SelectedDate)
+        {
+            this.flagOptions1.DateEditStartDate.DateTime = SelectedDate;
         }
     }
 }

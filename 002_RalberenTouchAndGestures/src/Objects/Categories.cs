@@ -92,21 +92,20 @@ namespace Ralberen.TouchAndGestures.Objects
 								// movetoend keeps item order.
 								this.Insert(0, cat);
 								movetoend[j] = cat.Name;
+								// Only names that match a store category are counted and placed.
+								j++;
 							}
 						}
-						// j advances even when no store category matches, leaving a null slot for
-						// that name in movetoend.
-						j++;
 					}
 
 					object[] temp = new object[this.Count];
 					try
 					{
-						// Sorted unapplied names start at index ItemCategories.Count, leaving the
-						// front slots for applied names; e.g. 2 applied and 5 others gives a
-						// 7-slot array with names at 2..6.
-						Array.Copy(AllCategoriesSorted, 0, temp, ItemCategories.Count, AllCategoriesSorted.Length);
-						Array.Copy(movetoend, 0, temp, 0, movetoend.Length);
+						// Sorted unapplied names start at index j, leaving the front slots for
+						// applied names; e.g. 2 applied and 5 others gives a 7-slot array with
+						// names at 2..6.
+						Array.Copy(AllCategoriesSorted, 0, temp, j, AllCategoriesSorted.Length);
+						Array.Copy(movetoend, 0, temp, 0, j);
 						AllCategoriesSorted = temp;
 					}
 					catch { }

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Microsoft.Office.Interop.Outlook;
@@ -70,9 +71,8 @@ namespace Ralberen.TouchAndGestures.Objects
                                 message.Categories = AddinModule.CurrentInstance.UserSettings.QuickCategory;
                             else
                             {
-                                // This is a substring test, so a quick category of "Work" is
-                                // skipped when "Homework" is already present.
-                                if (message.Categories.Contains(AddinModule.CurrentInstance.UserSettings.QuickCategory) == false)
+                                // Whole names are compared, so "Work" is still added beside "Homework".
+                                if (message.Categories.Split(',').Select(name => name.Trim()).Contains(AddinModule.CurrentInstance.UserSettings.QuickCategory) == false)
                                     message.Categories = message.Categories + "," + AddinModule.CurrentInstance.UserSettings.QuickCategory;
                             }
                         }
