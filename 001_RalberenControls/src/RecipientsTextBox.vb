@@ -81,9 +81,9 @@ Public Class RecipientsTextBox
                 OldValue = ""
                 Exit Property
             End If
-            ' An empty array leaves the text unchanged; two or more entries are joined with the
-            ' delimiter that AddressDilimiterType names, also before Load sets AddressDelimiter.
-            Dim delimiter As String = If(AddressDilimiterType = AddressDelimiterTypes.SemiColon, ";", ",")
+            ' An empty array leaves the text unchanged; two or more entries are joined with
+            ' AddressDelimiter, which stays Nothing only while the type is the default SemiColon.
+            Dim delimiter As String = If(AddressDelimiter, ";")
             If value.Length <> 0 Then
                 If value.Length = 1 Then
                     If RecipientsText = "" Then
