@@ -318,13 +318,11 @@ namespace DevExpress.XtraBars
                 strip.Items.Add(customizeButton);
 
             var dock = Manager.DockControlFor(dockStyle);
+            // Docked again even on the same side, so that the new items are sized in the bar's font and images.
             var oldDock = strip.Parent as BarDockControl;
-            if (oldDock != dock)
-            {
-                oldDock?.Controls.Remove(strip);
-                dock?.Controls.Add(strip);
-                oldDock?.FitToBars();
-            }
+            oldDock?.Controls.Remove(strip);
+            dock?.Controls.Add(strip);
+            oldDock?.FitToBars();
             strip.Visible = visible;
             strip.ResumeLayout();
             dock?.FitToBars();
@@ -350,6 +348,9 @@ namespace DevExpress.XtraBars
                 {
                     customized.Visible = menuItem.Checked;
                     layoutChanged = true;
+                    // A toolkit that closes the menu before it toggles the check leaves no close to come.
+                    if (!Manager.IsCustomizing)
+                        ApplyCustomization();
                 };
                 button.DropDownItems.Add(menuItem);
             }
@@ -357,13 +358,19 @@ namespace DevExpress.XtraBars
             button.DropDownClosed += (sender, e) =>
             {
                 Manager.IsCustomizing = false;
-                if (!layoutChanged)
-                    return;
-                layoutChanged = false;
-                Manager.SaveLayout();
-                Build();
+                ApplyCustomization();
             };
             return button;
+        }
+
+        // Once the menu is closed, saves the links the user changed and lays the bar out again.
+        private void ApplyCustomization()
+        {
+            if (!layoutChanged)
+                return;
+            layoutChanged = false;
+            Manager.SaveLayout();
+            Build();
         }
     }
 

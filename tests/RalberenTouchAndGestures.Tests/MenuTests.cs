@@ -245,13 +245,19 @@ namespace Ralberen.TouchAndGestures.Tests
                 var ball = host.OpenBall();
                 Click(ball, "barLBSwitch");
                 ball.Size = new Size(520, 120);
+                // The user takes Delete off the bar in its » menu; the bar is laid out again at once, its items as large as before.
+                Func<Size> openSize = () => Strip(ball).Items.Cast<ToolStripItem>().Single(i => i.Text == "Open").Size;
+                var size = openSize();
+                var customize = Strip(ball).Items.OfType<ToolStripDropDownButton>().Single(b => b.Text == "\u00bb");
+                customize.ShowDropDown();
+                customize.DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == Host.Field<BarItem>(ball, "barLBDelete").Caption).PerformClick();
+                Assert.DoesNotContain("barLBDelete", OnBar(ball));
+                Assert.Equal(size, openSize());
                 Click(ball, "barLBSwitchTouchPadLayout");
                 ball.Size = new Size(70, 600);
                 Click(ball, "barLBSwitchTouchPadLayout");
                 Assert.Equal(new Size(520, 120), ball.Size);
                 host.Button("Touch Ball").PerformClick();
-                // A user had taken Delete off the bar.
-                Registry.SetValue(@"HKEY_CURRENT_USER\" + Host.SettingsKey + @"\TouchBar", "HiddenLinks", "barLBDelete");
                 Assert.Equal(new object[] { 1, 520, 120, 70, 600 }, new[] { "LastLayoutMode", "TouchPadHWidth", "TouchPadHHeight", "TouchPadVWidth", "TouchPadVHeight" }.Select(Saved));
                 ball = host.OpenBall();
                 Assert.Equal(new Size(520, 120), ball.Size);
