@@ -322,7 +322,8 @@ namespace DevExpress.XtraBars
             var oldDock = strip.Parent as BarDockControl;
             oldDock?.Controls.Remove(strip);
             dock?.Controls.Add(strip);
-            oldDock?.FitToBars();
+            if (oldDock != dock)
+                oldDock?.FitToBars();
             strip.Visible = visible;
             strip.ResumeLayout();
             dock?.FitToBars();
