@@ -236,6 +236,8 @@ Public Class RecipientsTextBox
                 LoadRecipients(False)
             Else
                 Me.Resolved = True
+                ' The text is the loaded one again, so the collection is rebuilt from it.
+                If RecipientsCollection IsNot Nothing Then LoadRecipients(True)
             End If
         End If
 
@@ -243,7 +245,8 @@ Public Class RecipientsTextBox
 
     ''' <summary>
     ''' Repeats the delimiter mapping because the property setter never runs when the default
-    ''' type is kept. Loading is set last so the next text change is treated as loaded data.
+    ''' type is kept. Loading is set last so the next text change is treated as loaded data,
+    ''' unless Recipients was set before Load.
     ''' </summary>
     Private Sub RecipientsTextBox_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Me.AddressDilimiterType = AddressDelimiterTypes.SemiColon Then
@@ -252,7 +255,12 @@ Public Class RecipientsTextBox
             Me.AddressDelimiter = ","
         End If
         Resolved = False
-        Loading = True
+        ' Recipients set before Load already gave the loaded text, so the next change is the user's.
+        If String.IsNullOrEmpty(OldValue) Then
+            Loading = True
+        Else
+            LoadRecipients(True)
+        End If
     End Sub
     Private Sub LoadRecipients(ResolvedByDefault As Boolean)
         RecipientsCollection = New Collection
@@ -293,7 +301,8 @@ Public Class RecipientsTextBox
 
 
     ''' <summary>
-    ''' Colours the first case-insensitive match of name, black when resolved and red when not.
+    ''' Colours the first case-insensitive match of name, black when resolved and red when not;
+    ''' a name not in the text is left alone.
     ''' </summary>
     Public Sub ResolveRecipient(name As String, resolved As Boolean)
         SetRecipientIndicator(name, resolved)
@@ -301,6 +310,8 @@ Public Class RecipientsTextBox
 
     Private Sub SetRecipientIndicator(name As String, resolved As Boolean)
 
+        ' A name that is no longer in the text has nothing to colour.
+        If InStr(RecipientsText, name, CompareMethod.Text) = 0 Then Exit Sub
         ' InStr is one-based and SelectionStart zero-based, hence the minus one.
         RichTextBox1.SelectionStart = InStr(RecipientsText, name, CompareMethod.Text) - 1
         RichTextBox1.SelectionLength = Len(name)

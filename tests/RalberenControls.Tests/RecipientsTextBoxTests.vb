@@ -25,8 +25,8 @@ Public Class RecipientsTextBoxTests
 
     <Fact>
     Public Sub RecipientsBecomeTextThatValidatesAsResolved()
-        Using f As New Form, box As New RecipientsTextBox
-            f.Controls.Add(box)
+        Using f As New Form, box As New RecipientsTextBox, early As New RecipientsTextBox With {.Recipients = {"ann@x.com", "Bob"}}
+            f.Controls.AddRange({box, early})
             f.Show()
             box.Recipients = {"ann@x.com", "Bob"}
             Assert.Equal("ann@x.com;Bob", box.RecipientsText)
@@ -34,6 +34,16 @@ Public Class RecipientsTextBoxTests
             f.ValidateChildren()
             Assert.Equal("cy@z.com", box.RecipientsText)
             Assert.True(box.Resolved)
+            Assert.Equal("cy@z.com True ", Listed(box))
+            ' Set before Load: loaded then, so the user's first edit is not taken as loaded.
+            Assert.Equal("ann@x.com True |Bob True ", Listed(early))
+            early.RichTextBox1.Text = "cy@z.com"
+            f.ValidateChildren()
+            Assert.False(early.Resolved)
+            early.RichTextBox1.Text = "ann@x.com;Bob"
+            f.ValidateChildren()
+            Assert.True(early.Resolved)
+            Assert.Equal("ann@x.com True |Bob True ", Listed(early))
         End Using
     End Sub
 
@@ -67,6 +77,8 @@ Public Class RecipientsTextBoxTests
             box.ResolveRecipient("bobby", True)
             rtb.Select(5, 5)
             Assert.Equal(Color.Black, rtb.SelectionColor)
+            box.ResolveRecipient("cy", False)
+            Assert.False(rtb.SelectionColor = Color.Red)
         End Using
     End Sub
 
