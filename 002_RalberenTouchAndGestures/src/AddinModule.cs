@@ -927,13 +927,14 @@ namespace Ralberen.TouchAndGestures {
             {
                 try
                 {
-                    // A failed send is only logged; the user sees no message in that case.
+                    // A failed send is logged and the user is told.
                     outlookMsg.Send();
                     MessageBox.Show(null, "The support email has been successfully sent.", "Support Email Sent", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                 }
                 catch (Exception exception4)
                 {
                     CurrentInstance.Logger.UnknownError(exception4, true, "Ralberen.TouchAndGestures.AddinModule.SendTraceLog(Send): ");
+                    MessageBox.Show(null, "The support email could not be sent.", "Support Email Not Sent", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 }
             }
             outlookMsg = null;
@@ -959,8 +960,8 @@ namespace Ralberen.TouchAndGestures {
             }
             Ralberen.TouchAndGestures.Dialogs.Settings settings = new Ralberen.TouchAndGestures.Dialogs.Settings();
             settings.ShowDialog();
-            // ShowDialog does not dispose the form, so Close is called explicitly afterwards.
-            settings.Close();
+            // ShowDialog does not dispose the form, so it is disposed explicitly afterwards.
+            settings.Dispose();
             settings = null;
             // Pressing the toggle and calling ToggleTouchBall builds a fresh TouchBall, so it
             // starts with whatever the dialog changed.

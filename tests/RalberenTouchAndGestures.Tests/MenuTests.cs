@@ -6,10 +6,12 @@ using System.Reflection;
 using System.Windows.Forms;
 using MainMenu = Ralberen.TouchAndGestures.Controls.MainMenu;
 using DevExpress.XtraBars;
+using DevExpress.XtraBars.Ribbon;
 using Microsoft.Office.Interop.Outlook;
 using Microsoft.Win32;
 using Ralberen.TouchAndGestures.Controls;
 using Ralberen.TouchAndGestures.Forms;
+using Ralberen.TouchAndGestures.Objects;
 using Xunit;
 
 namespace Ralberen.TouchAndGestures.Tests
@@ -65,6 +67,10 @@ namespace Ralberen.TouchAndGestures.Tests
             Assert.Equal("Plain", mail.Categories);
             Open(menu, "barSubItemCategories").Single(c => c.Caption == "Clear All Categories").PerformClick();
             Assert.Null(mail.Categories);
+            // The rebuild took the old category buttons alone out of the ribbon's items.
+            var items = Host.Field<RibbonControl>(menu, "ribbonControl1").Items;
+            Assert.Equal(3, items.Count(i => i.Id > 100));
+            Assert.All(Flags, f => Assert.Contains(Host.Field<BarItem>(menu, "barCheckItem" + f), items));
             Click(menu, "barCheckItemTomorrow");
             Assert.Equal(OlFlagStatus.olFlagMarked, mail.FlagStatus);
             Assert.Equal(DateTime.Today.AddDays(1), mail.TaskDueDate);
@@ -112,12 +118,21 @@ namespace Ralberen.TouchAndGestures.Tests
                 Assert.Equal("Call back", mail.FlagRequest);
                 Assert.True(mail.ReminderSet);
                 Assert.Equal(reminder, mail.ReminderTime);
+                Host.Answer(() => Click(menu, "barButtonItemFlagAddReminder"), form =>
+                {
+                    ((CustomFlag)form).flagOptions1.chkReminderTime.Checked = true;
+                    ((CustomFlag)form).flagOptions1.TimeEditReminder.Time = reminder.AddHours(1);
+                    form.DialogResult = DialogResult.OK;
+                });
+                Assert.Equal(reminder.AddHours(1), mail.ReminderTime);
 
                 foreach (var go in new[] { "Calendar", "Contacts", "Tasks", "Inbox" })
                 {
                     Click(menu, "barButtonItem" + go);
                     Assert.Equal(go, host.Explorer.CurrentFolder.Name);
                 }
+                Commands.PreviousFolder();
+                Assert.Equal("Tasks", host.Explorer.CurrentFolder.Name);
             }
         }
 
@@ -181,6 +196,9 @@ namespace Ralberen.TouchAndGestures.Tests
                     Open(menu, "barSubItemFlags");
                     Assert.Equal(flag.Item1, FlagChecked(menu));
                 }
+                mail.MarkAsTask(OlMarkInterval.olMarkToday);
+                Assert.True(FlagActions.ClearFlag(host.Explorer.Selection));
+                Assert.Equal(OlFlagStatus.olNoFlag, mail.FlagStatus);
             }
         }
 

@@ -113,8 +113,8 @@ namespace Ralberen.TouchAndGestures.Controls
 
         private void barButtonItemFlagAddReminder_ItemClick(object sender, ItemClickEventArgs e)
         {
-            var customFlagForm = new CustomFlag();
-            customFlagForm.ShowDialog();
+            // The reminder is set in the custom flag dialog and applied as the custom flag is.
+            barButtonItemFlagCustom_ItemClick(sender, e);
         }
 
         private void barButtonItemFlagCustom_ItemClick(object sender, ItemClickEventArgs e)
@@ -135,6 +135,7 @@ namespace Ralberen.TouchAndGestures.Controls
                     customFlagForm.flagOptions1.TimeEditReminder.Time,
                     FlagActions.FlagOffsets.None, false);
             }
+            customFlagForm.Dispose();
         }
 
         private void barButtonItemInbox_ItemClick(object sender, ItemClickEventArgs e)
@@ -231,12 +232,13 @@ namespace Ralberen.TouchAndGestures.Controls
                 if (barSubItemCategories.ItemLinks.Count != 0)
                 {
                     barSubItemCategories.ItemLinks.Clear();
-                    for (var i = 0; i < ribbonControl1.Items.Count; i++)
+                    // Backwards, so a removal skips no item.
+                    for (var i = ribbonControl1.Items.Count - 1; i >= 0; i--)
                     {
                         var item = ribbonControl1.Items[i];
-                        // Items are matched by the BarCheckItem type name, so every ribbon item of
-                        // that type is removed, not only the category buttons.
-                        if (item.ToString() == "DevExpress.XtraBars.BarCheckItem")
+                        // Only the category buttons and "More" submenus built here have ids above
+                        // 100, so the designer's flag buttons stay.
+                        if (item.Id > 100)
                         {
                             ribbonControl1.Items.Remove(item);
                         }
@@ -415,8 +417,9 @@ namespace Ralberen.TouchAndGestures.Controls
             barButtonItem.Name = "barButtonItemCat" + CategoryButtonsCount;
             barButtonItem.ItemClick += (ApplyCategory_ItemClick);
 
-            // Runtime ids start at 101, above every designer id (the highest is 61, MaxItemId 62).
-            barButtonItem.Id = 100 + CategoryButtonsCount;
+            // Runtime ids start at 101, above every designer id (the highest is 61, MaxItemId 62),
+            // and count the "More" submenus too, so no two are alike.
+            barButtonItem.Id = 100 + CategoryButtonsCount + CategoryMenuButtonsCount;
             barButtonItem.RibbonStyle = RibbonItemStyles.Large;
 
             // Categories already on the item start checked and use the same LightSalmon highlight
@@ -449,7 +452,7 @@ namespace Ralberen.TouchAndGestures.Controls
             // Index 38 is the "arrow_right_blue.ico" key in imageList1.
             barButtonItem.ImageIndex = 38;
             barButtonItem.ItemClick += (MoreCategories_ItemClick);
-            barButtonItem.Id = 100 + CategoryMenuButtonsCount;
+            barButtonItem.Id = 100 + CategoryButtonsCount + CategoryMenuButtonsCount;
             barButtonItem.RibbonStyle = RibbonItemStyles.Large;
             barButtonItem.ItemInMenuAppearance.Normal.BackColor = Color.LightGray;
 

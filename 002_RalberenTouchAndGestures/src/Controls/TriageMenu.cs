@@ -332,13 +332,14 @@ namespace Ralberen.TouchAndGestures.Controls
             {
                 barSubItemCategories.ItemLinks.Clear();
 
-                // Category buttons were also added to ribbonControl1.Items, so they are taken out
-                // of the ribbon as well as the submenu.
-                for (int i = 0; i < ribbonControl1.Items.Count; i++)
+                // Category buttons and "More" submenus were also added to ribbonControl1.Items, so
+                // they are taken out of the ribbon as well as the submenu. They alone have ids
+                // above 100; the loop runs backwards so a removal skips no item.
+                for (int i = ribbonControl1.Items.Count - 1; i >= 0; i--)
                 {
                     BarItem item = ribbonControl1.Items[i];
 
-                    if (item.ToString() == "DevExpress.XtraBars.BarCheckItem")
+                    if (item.Id > 100)
                     {
                         ribbonControl1.Items.Remove(item);
                     }
@@ -516,8 +517,8 @@ namespace Ralberen.TouchAndGestures.Controls
             newButton.ItemClick += ApplyCategory_ItemClick;
 
             // Dynamic Ids start at 101, above the designer's Ids, which go up to 58 (MaxItemId
-            // 59).
-            newButton.Id = 100 + CategoryButtonsCount;
+            // 59), and count the 'More' submenus too, so no two are alike.
+            newButton.Id = 100 + CategoryButtonsCount + CategoryMenuButtonsCount;
             newButton.RibbonStyle = RibbonItemStyles.Large;
 
             // Categories already active on the item start checked, with the same LightSalmon
@@ -571,7 +572,7 @@ namespace Ralberen.TouchAndGestures.Controls
             specialCategoriesButton.ImageIndex = 38;
             specialCategoriesButton.ItemClick += MoreCategories_ItemClick;
 
-            specialCategoriesButton.Id = 100 + CategoryMenuButtonsCount;
+            specialCategoriesButton.Id = 100 + CategoryButtonsCount + CategoryMenuButtonsCount;
             specialCategoriesButton.RibbonStyle = RibbonItemStyles.Large;
             specialCategoriesButton.ItemInMenuAppearance.Normal.BackColor = Color.LightGray;
 

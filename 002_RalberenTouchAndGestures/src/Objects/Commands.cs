@@ -17,10 +17,11 @@ namespace Ralberen.TouchAndGestures.Objects
                     // The direct cast throws InvalidCastException if the returned folder object is
                     // not a Folder.
                     oFolder = (Folder) ons.GetDefaultFolder(foldertype);
-                    // ActiveExplorer returns null when no Outlook explorer window is open, so the
-                    // assignment below would then throw.
+                    // ActiveExplorer returns null when no Outlook explorer window is open; there is
+                    // then no window to move.
                     Explorer objectExplorer = AddinModule.CurrentInstance.OutlookAppObj.ActiveExplorer();
-                    objectExplorer.CurrentFolder = oFolder;
+                    if (objectExplorer != null)
+                        objectExplorer.CurrentFolder = oFolder;
 
         }
         internal static void NextFolder()

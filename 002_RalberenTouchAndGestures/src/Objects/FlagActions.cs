@@ -81,8 +81,8 @@ namespace Ralberen.TouchAndGestures.Objects
             return returnValue;
         }
         /// <summary>
-        /// Walks the selection and releases each item's COM reference. Every item fetched through
-        /// the indexer is released even when nothing else is done with it.
+        /// Walks the selection, clears the flag of each mail in it and releases each item's COM
+        /// reference.
         /// </summary>
         internal static bool ClearFlag(Outlook.Selection currentSelection)
         {
@@ -139,6 +139,8 @@ namespace Ralberen.TouchAndGestures.Objects
                     }
                     if (curMessage != null)
                     {
+                        if (curMessage is Outlook.MailItem)
+                            ClearFlag((Outlook.MailItem)curMessage);
                         Ralberen.Utilities.Functions.Kill(curMessage);
                         curMessage = null;
                     }
@@ -276,8 +278,9 @@ namespace Ralberen.TouchAndGestures.Objects
             }
             try
             {
-                // A failed save is swallowed, and the method still returns true below.
+                // A failed save is swallowed, and the method returns false.
                 mailItem.Save();
+                returnValue = true;
             }
             catch (Exception)
             {
@@ -288,7 +291,6 @@ namespace Ralberen.TouchAndGestures.Objects
             // happens even if the save failed.
             Ralberen.Utilities.Functions.Kill(PA);
             PA = null;
-            returnValue = true;
             return returnValue;
         }
         /// <summary>

@@ -71,7 +71,8 @@ namespace Ralberen.TouchAndGestures.Objects
             try
             {
 
-                var allowTouchFormResizing = Convert.ToInt16( Registry.GetValue(cuKey, "AllowTouchFormResizing", 1));
+                // A missing key gives null, which takes the default too.
+                var allowTouchFormResizing = Convert.ToInt16( Registry.GetValue(cuKey, "AllowTouchFormResizing", 1) ?? 1);
                 if(allowTouchFormResizing==1){
                     AllowTouchFormResizing = true;
                 } else {
