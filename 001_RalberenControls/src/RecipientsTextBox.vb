@@ -310,10 +310,11 @@ Public Class RecipientsTextBox
 
     Private Sub SetRecipientIndicator(name As String, resolved As Boolean)
 
+        Dim position As Integer = InStr(RecipientsText, name, CompareMethod.Text)
         ' A name that is no longer in the text has nothing to colour.
-        If InStr(RecipientsText, name, CompareMethod.Text) = 0 Then Exit Sub
+        If position = 0 Then Exit Sub
         ' InStr is one-based and SelectionStart zero-based, hence the minus one.
-        RichTextBox1.SelectionStart = InStr(RecipientsText, name, CompareMethod.Text) - 1
+        RichTextBox1.SelectionStart = position - 1
         RichTextBox1.SelectionLength = Len(name)
         If resolved Then
             RichTextBox1.SelectionColor = System.Drawing.Color.Black
