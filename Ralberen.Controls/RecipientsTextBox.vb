@@ -86,17 +86,9 @@ Public Class RecipientsTextBox
             Dim delimiter As String = If(AddressDelimiter, ";")
             If value.Length <> 0 Then
                 If value.Length = 1 Then
-                    If RecipientsText = "" Then
-                        RecipientsText = value(0)
-                    Else
-                        RecipientsText = value(0)
-                    End If
+                    RecipientsText = value(0)
                 Else
-                    If RichTextBox1.Text = "" Then
-                        RichTextBox1.Text = Join(value, delimiter)
-                    Else
-                        RichTextBox1.Text = Join(value, delimiter)
-                    End If
+                    RichTextBox1.Text = Join(value, delimiter)
                 End If
             End If
             ' Snapshot taken after setting the text, so validation sees no edit until the user
@@ -275,7 +267,6 @@ Public Class RecipientsTextBox
             Recipient.EmailAddress = Trim(Name)
             If ResolvedByDefault Then
                 Recipient.Resolved = True
-                Recipient.EmailAddress = Trim(Name)
             Else
                 Recipient.TextToResolve = Trim(Name)
             End If
