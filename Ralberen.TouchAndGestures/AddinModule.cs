@@ -66,7 +66,7 @@ namespace Ralberen.TouchAndGestures {
         private IContainer components;
         private const string ProductName = "Touch & Gestures";
         private static MailItem _currentMailItem;
-        private bool IsAppinEnabled1;
+        private bool _isAppinEnabled;
 
         public AddinModule()
         {
@@ -170,24 +170,24 @@ namespace Ralberen.TouchAndGestures {
             {
                 // The sister add-ins decide whether the shared store and blog buttons are hidden.
                 // This must run before the list is released below.
-                bool flag = Ralberen.Utilities.Functions.IsSharedAppinGroupVisibleInASisterAddin(this.LoadedSisterAddins);
-                CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): hideCommonControls = " + flag.ToString());
-                if (flag)
+                bool hideCommonControls = Ralberen.Utilities.Functions.IsSharedAppinGroupVisibleInASisterAddin(this.LoadedSisterAddins);
+                CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): hideCommonControls = " + hideCommonControls.ToString());
+                if (hideCommonControls)
                 {
                     this.adxRibbonButtonGetMoreRalberen.Visible = false;
                     this.adxRibbonButtonStoreBlog.Visible = false;
                 }
                 CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): Looping through " + this.LoadedSisterAddins.Count.ToString() + " sister addins...");
-                int num = 0;
-                foreach (object obj2 in this.LoadedSisterAddins)
+                int addinNumber = 0;
+                foreach (object sisterAddin in this.LoadedSisterAddins)
                 {
                     try
                     {
-                        num++;
-                        CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): Killing addin " + num.ToString() + "...");
+                        addinNumber++;
+                        CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): Killing addin " + addinNumber.ToString() + "...");
                         // Releases each sister add-in object collected in LogEnvironmentDetails. A
                         // failure on one is logged and the loop moves on to the next.
-                        Ralberen.Utilities.Functions.Kill(obj2);
+                        Ralberen.Utilities.Functions.Kill(sisterAddin);
                         CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.AddinModule_OnRibbonBeforeCreate(): Addin killed");
                     }
                     catch (Exception exception)
@@ -222,8 +222,8 @@ namespace Ralberen.TouchAndGestures {
             {
                 // The version comes from the executing assembly and is refreshed each time the
                 // backstage view opens.
-                string str = Assembly.GetExecutingAssembly().GetName().Version.ToString();
-                this.AdxBSLCVersion.Caption = "Version: " + str;
+                string version = Assembly.GetExecutingAssembly().GetName().Version.ToString();
+                this.AdxBSLCVersion.Caption = "Version: " + version;
             }
             catch (Exception exception)
             {
@@ -235,11 +235,11 @@ namespace Ralberen.TouchAndGestures {
         private void adxBGBDeauthorize_OnClick(object sender, AddinExpress.MSO.IRibbonControl control)
         {
             CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.adxBGBDeauthorize_OnClick(): Enter...");
-            bool flag = this.Activator.Deauthorize();
-            CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.adxBGBDeauthorize_OnClick(): Deauthorize = " + flag.ToString());
+            bool deauthorized = this.Activator.Deauthorize();
+            CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.adxBGBDeauthorize_OnClick(): Deauthorize = " + deauthorized.ToString());
             // Only a successful deauthorize disables the add-in and brings back the ribbon
             // Activate button.
-            if (flag)
+            if (deauthorized)
             {
                 this.IsAppinEnabled = false;
                 this.adxRBActivate.Visible = true;
@@ -358,9 +358,8 @@ namespace Ralberen.TouchAndGestures {
 
         private void GetSelection()
         {
-            Microsoft.Office.Interop.Outlook.Selection selection = null;
             Microsoft.Office.Interop.Outlook.Explorer explorer = this.OutlookAppObj.ActiveExplorer();
-            selection = explorer.Selection;
+            Microsoft.Office.Interop.Outlook.Selection selection = explorer.Selection;
             if (ItemActions.IsSelectionSupported(selection, OlObjectClass.olMail))
             {
                 if (this.TouchBallForm != null)
@@ -385,7 +384,7 @@ namespace Ralberen.TouchAndGestures {
 
         internal string GetProductName()
         {
-            string str = "Touch and Gestures";
+            string productName = "Touch and Gestures";
             try
             {
                 // The assembly title becomes the product name and the trace-log file name.
@@ -398,13 +397,13 @@ namespace Ralberen.TouchAndGestures {
                 // With no title attribute, attribute stays null and this throws. The catch keeps
                 // the default name, and it logs through CurrentInstance.Logger, which may not
                 // exist yet while LoadLogger is running.
-                str = attribute.Title;
+                productName = attribute.Title;
             }
             catch (Exception exception)
             {
                 CurrentInstance.Logger.UnknownError(exception, true, "Ralberen.TouchAndGestures.AddinModule.GetProductName(): ");
             }
-            return str;
+            return productName;
         }
 
         internal object GetProperty(ref object thing, string propName)
@@ -760,11 +759,10 @@ namespace Ralberen.TouchAndGestures {
 
         private void LoadLogger()
         {
-            string str = "";
             // The log file is named after the product title plus " tracelog.txt" and placed in the
             // add-in's base directory. SendTraceLog attaches it from there.
-            str = this.GetProductName() + " tracelog.txt";
-            this.Logger = new Ralberen.Utilities.Logger(new TraceSwitch("ErrorLoggingSwitch", "Error logging"), base.ADXAppDomain.BaseDirectory, str);
+            string fileName = this.GetProductName() + " tracelog.txt";
+            this.Logger = new Ralberen.Utilities.Logger(new TraceSwitch("ErrorLoggingSwitch", "Error logging"), base.ADXAppDomain.BaseDirectory, fileName);
         }
 
         private void LogEnvironmentDetails()
@@ -779,9 +777,8 @@ namespace Ralberen.TouchAndGestures {
                 this.Logger.TraceThis(TraceLevel.Info, string.Format("...Outlook profile: {0}", base.OutlookProfileName));
                 this.Logger.TraceThis(TraceLevel.Info, string.Format("...Outlook Shutdownbehavior: {0}", base.OutlookShutdownBehavior));
                 this.Logger.TraceThis(TraceLevel.Info, string.Format("...Office color scheme: {0}", base.OfficeColorScheme));
-                string str = "";
-                str = Assembly.GetExecutingAssembly().GetName().Version.ToString();
-                this.Logger.TraceThis(TraceLevel.Info, "...Assembly version " + str);
+                string version = Assembly.GetExecutingAssembly().GetName().Version.ToString();
+                this.Logger.TraceThis(TraceLevel.Info, "...Assembly version " + version);
                 this.Logger.TraceThis(TraceLevel.Info, "...Add-In directory: " + base.ADXAppDomain.BaseDirectory);
                 this.Logger.TraceThis(TraceLevel.Info, "...RegisterForAllUsers: " + base.RegisterForAllUsers);
                 this.Logger.TraceThis(TraceLevel.Info, "...RegistryKey: " + base.RegistryKey);
@@ -794,29 +791,28 @@ namespace Ralberen.TouchAndGestures {
                 {
                     try
                     {
-                        Microsoft.Office.Core.COMAddIn iD = this.OutlookApp.COMAddIns.Item(i);
-                        if (iD.Connect)
+                        Microsoft.Office.Core.COMAddIn addIn = this.OutlookApp.COMAddIns.Item(i);
+                        if (addIn.Connect)
                         {
                             // The add-in's own ProgID is excluded, so only other shared add-ins
                             // are collected.
-                            if ((iD.ProgId != base.GetProgID()) && Ralberen.Utilities.Functions.IsASharedAppinByProgID(iD.ProgId))
+                            if ((addIn.ProgId != base.GetProgID()) && Ralberen.Utilities.Functions.IsASharedAppinByProgID(addIn.ProgId))
                             {
                                 if (this.LoadedSisterAddins == null)
                                 {
                                     this.LoadedSisterAddins = new ArrayList();
                                 }
-                                CurrentInstance.Logger.TraceThis(TraceLevel.Info, string.Format("...***Adding addin {0} to sister collection...", iD.ProgId));
+                                CurrentInstance.Logger.TraceThis(TraceLevel.Info, string.Format("...***Adding addin {0} to sister collection...", addIn.ProgId));
                                 // These sister add-in objects are held as live COM references.
                                 // AddinModule_OnRibbonBeforeCreate releases them and clears the
                                 // list.
-                                this.LoadedSisterAddins.Add(iD.Object);
+                                this.LoadedSisterAddins.Add(addIn.Object);
                             }
-                            CurrentInstance.Logger.TraceThis(TraceLevel.Info, string.Format("...{0} ({1})", iD.ProgId, iD.Description));
+                            CurrentInstance.Logger.TraceThis(TraceLevel.Info, string.Format("...{0} ({1})", addIn.ProgId, addIn.Description));
                         }
                         // Only the COMAddIn wrapper is released here. Its Object, if it was added
                         // to LoadedSisterAddins, stays alive until the ribbon is built.
-                        Ralberen.Utilities.Functions.Kill(iD);
-                        iD = null;
+                        Ralberen.Utilities.Functions.Kill(addIn);
                     }
                     catch (Exception exception)
                     {
@@ -827,19 +823,17 @@ namespace Ralberen.TouchAndGestures {
                 // Verbose.
                 if (this.Logger.ErrorSwitch.Level > TraceLevel.Info)
                 {
-                    Process process = null;
                     this.Logger.TraceThis(TraceLevel.Verbose, "Running processes:");
                     try
                     {
-                        foreach (Process process2 in Process.GetProcesses())
+                        foreach (Process process in Process.GetProcesses())
                         {
-                            process = process2;
                             this.Logger.TraceThis(TraceLevel.Info, "..." + process.ProcessName);
                         }
                     }
-                    catch (Exception exception2)
+                    catch (Exception exception)
                     {
-                        this.Logger.UnknownError(exception2, true, "AddinModule.LogEnvironmentDetails(Running processes)");
+                        this.Logger.UnknownError(exception, true, "AddinModule.LogEnvironmentDetails(Running processes)");
                     }
                 }
             }
@@ -853,14 +847,14 @@ namespace Ralberen.TouchAndGestures {
             this.OutlookApp.ActiveExplorer().CommandBars.ExecuteMso(idMso);
         }
 
-        private void OpenURL(string p)
+        private void OpenURL(string url)
         {
             try
             {
                 // The AppStarting cursor covers the delay while the default browser launches. The
                 // finally block restores it even when Start fails.
                 System.Windows.Forms.Cursor.Current = Cursors.AppStarting;
-                Process.Start(p);
+                Process.Start(url);
             }
             catch (Exception exception)
             {
@@ -877,15 +871,14 @@ namespace Ralberen.TouchAndGestures {
         /// </summary>
         internal void SendTraceLog()
         {
-            string to = null;
             MailItem outlookMsg = null;
             // Yes opens the message for editing; No sends it at once with no further prompt.
-            bool flag = MessageBox.Show(null, "Would you like to add details (e.g. error messages, screenshots, steps to reproduce a bug, etc.) to the support email?  Click Yes to edit the email, or click No to send the email automatically.", "Edit Support Email?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes;
-            to = Ralberen.TouchAndGestures.Properties.Settings.Default.SupportEmail;
+            bool editEmail = MessageBox.Show(null, "Would you like to add details (e.g. error messages, screenshots, steps to reproduce a bug, etc.) to the support email?  Click Yes to edit the email, or click No to send the email automatically.", "Edit Support Email?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes;
+            string to = Ralberen.TouchAndGestures.Properties.Settings.Default.SupportEmail;
             this.Logger.TraceThis(TraceLevel.Info, "AddinModule.SendTraceLog(): Sending trace log...");
-            string str2 = System.IO.Path.Combine(base.ADXAppDomain.BaseDirectory, "Ralberen.TouchAndGestures.config");
+            string settingsFile = System.IO.Path.Combine(base.ADXAppDomain.BaseDirectory, "Ralberen.TouchAndGestures.config");
 
-            this.Logger.TraceThis(TraceLevel.Info, string.Format("Ralberen.TouchAndGestures.AddinModule.SendTraceLog(): Adding settings file from {0}...", str2));
+            this.Logger.TraceThis(TraceLevel.Info, string.Format("Ralberen.TouchAndGestures.AddinModule.SendTraceLog(): Adding settings file from {0}...", settingsFile));
             try
             {
                 // Without a mail item nothing can be sent, so the method stops here after logging.
@@ -907,19 +900,19 @@ namespace Ralberen.TouchAndGestures {
                 // lets the email go out with the other one.
                 outlookMsg.Attachments.Add(this.Logger.FilePath + this.Logger.FileName, Missing.Value, Missing.Value, Missing.Value);
             }
-            catch (Exception exception2)
+            catch (Exception exception)
             {
-                this.Logger.UnknownError(exception2, true, "AddinModule.SendTraceLog(Att1): " + this.Logger.FilePath + this.Logger.FileName);
+                this.Logger.UnknownError(exception, true, "AddinModule.SendTraceLog(Att1): " + this.Logger.FilePath + this.Logger.FileName);
             }
             try
             {
-                outlookMsg.Attachments.Add(str2, Missing.Value, Missing.Value, Missing.Value);
+                outlookMsg.Attachments.Add(settingsFile, Missing.Value, Missing.Value, Missing.Value);
             }
-            catch (Exception exception3)
+            catch (Exception exception)
             {
-                this.Logger.UnknownError(exception3, true, "AddinModule.SendTraceLog(Att2): " + str2);
+                this.Logger.UnknownError(exception, true, "AddinModule.SendTraceLog(Att2): " + settingsFile);
             }
-            if (flag)
+            if (editEmail)
             {
                 outlookMsg.Display(Missing.Value);
             }
@@ -931,25 +924,24 @@ namespace Ralberen.TouchAndGestures {
                     outlookMsg.Send();
                     MessageBox.Show(null, "The support email has been successfully sent.", "Support Email Sent", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                 }
-                catch (Exception exception4)
+                catch (Exception exception)
                 {
-                    CurrentInstance.Logger.UnknownError(exception4, true, "Ralberen.TouchAndGestures.AddinModule.SendTraceLog(Send): ");
+                    CurrentInstance.Logger.UnknownError(exception, true, "Ralberen.TouchAndGestures.AddinModule.SendTraceLog(Send): ");
                     MessageBox.Show(null, "The support email could not be sent.", "Support Email Not Sent", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 }
             }
-            outlookMsg = null;
         }
 
         private void ShowSettings()
         {
-            bool flag = false;
-            // The touch ball is closed while the modal settings dialog is open, and flag records
-            // whether it was showing.
+            bool touchBallWasOpen = false;
+            // The touch ball is closed while the modal settings dialog is open, and
+            // touchBallWasOpen records whether it was showing.
             if (this.TouchBallForm != null)
             {
                 try
                 {
-                    flag = true;
+                    touchBallWasOpen = true;
                     this.TouchBallForm.Close();
                     this.TouchBallForm = null;
                 }
@@ -962,10 +954,9 @@ namespace Ralberen.TouchAndGestures {
             settings.ShowDialog();
             // ShowDialog does not dispose the form, so it is disposed explicitly afterwards.
             settings.Dispose();
-            settings = null;
             // Pressing the toggle and calling ToggleTouchBall builds a fresh TouchBall, so it
             // starts with whatever the dialog changed.
-            if (flag)
+            if (touchBallWasOpen)
             {
                 this.adxRBTouchBall.Pressed = true;
                 this.adxRBTouchBall.Invalidate();
@@ -1011,9 +1002,9 @@ namespace Ralberen.TouchAndGestures {
                             this.TouchBallForm.Visible = true;
                             this.TouchBallForm.Activate();
                         }
-                        catch (Exception exception2)
+                        catch (Exception exception)
                         {
-                            CurrentInstance.Logger.UnknownError(exception2, true, "Ralberen.TouchAndGestures.AddinModule.ToggleTouchBall(): ");
+                            CurrentInstance.Logger.UnknownError(exception, true, "Ralberen.TouchAndGestures.AddinModule.ToggleTouchBall(): ");
                         }
                     }
                 }
@@ -1024,9 +1015,9 @@ namespace Ralberen.TouchAndGestures {
                         this.TouchBallForm.Close();
                         this.TouchBallForm = null;
                     }
-                    catch (Exception exception3)
+                    catch (Exception exception)
                     {
-                        CurrentInstance.Logger.UnknownError(exception3, true, "Ralberen.TouchAndGestures.AddinModule.ToggleTouchBall(): ");
+                        CurrentInstance.Logger.UnknownError(exception, true, "Ralberen.TouchAndGestures.AddinModule.ToggleTouchBall(): ");
                     }
                 }
             }
@@ -1094,12 +1085,12 @@ namespace Ralberen.TouchAndGestures {
         {
             get
             {
-                return this.IsAppinEnabled1;
+                return this._isAppinEnabled;
             }
             set
             {
                 CurrentInstance.Logger.TraceThis(TraceLevel.Info, "Ralberen.TouchAndGestures.AddinModule.IsAppinEnabled.set(): Enter...");
-                this.IsAppinEnabled1 = value;
+                this._isAppinEnabled = value;
             }
         }
 
