@@ -49,11 +49,11 @@ namespace Ralberen.TouchAndGestures
         private TouchFormLayoutMode ActiveLayoutMode { get; set; }
 
 		// Private Properties - flags to control form state
-        private bool Deactivating1;
-        private bool ExplorerActive1;
-        private bool HideMe1;
-        private bool IsActive1;
-        private bool ShowMe1;
+        private bool _deactivating;
+        private bool _explorerActive;
+        private bool _hideMe;
+        private bool _isActive;
+        private bool _showMe;
 
         // Private Property - is current selected item enabled
         private bool IsCurrentEmailValid { get; set; }
@@ -122,15 +122,15 @@ namespace Ralberen.TouchAndGestures
         // Internal Property - whether the form is deactivating
         internal bool Deactivating
         {
-            get { return Deactivating1; }
-            set { Deactivating1 = value; }
+            get { return _deactivating; }
+            set { _deactivating = value; }
         }
         internal bool ExplorerActive
         {
-            get { return ExplorerActive1; }
+            get { return _explorerActive; }
             // Setting this to true also queues a show, so the form reappears whenever the Outlook
             // explorer becomes active.
-            set { ExplorerActive1 = value; if (value) ShowMe = true; }
+            set { _explorerActive = value; if (value) ShowMe = true; }
         }
 
         // Internal Property - reference to the currently active window
@@ -145,15 +145,15 @@ namespace Ralberen.TouchAndGestures
         // Internal Property - whether to hide the form
         internal bool HideMe
         {
-            get { return HideMe1; }
-            set { HideMe1 = value; }
+            get { return _hideMe; }
+            set { _hideMe = value; }
         }
 
         // Internal Property - whether the form is active
         internal bool IsActive
         {
-            get { return IsActive1; }
-            set { IsActive1 = value; }
+            get { return _isActive; }
+            set { _isActive = value; }
         }
 
         // Internal Property - last displayed window location
@@ -162,7 +162,7 @@ namespace Ralberen.TouchAndGestures
         // Internal Property - whether to show the form
         internal bool ShowMe
         {
-            get { return ShowMe1; }
+            get { return _showMe; }
             set 
             {
                 // A show request cancels any pending hide. If the form is already visible, no
@@ -174,13 +174,13 @@ namespace Ralberen.TouchAndGestures
                     if (this.Visible)
                     {
                         Deactivating = false;
-                        ShowMe1 = false;
+                        _showMe = false;
                     }
                     else
-                        ShowMe1 = true;
+                        _showMe = true;
                 }
                 else
-                    ShowMe1 = false;
+                    _showMe = false;
             }
         }
 
@@ -834,7 +834,7 @@ namespace Ralberen.TouchAndGestures
 
                 // Writes the backing field directly so the ExplorerActive setter does not also
                 // queue a ShowMe request.
-                this.ExplorerActive1 = true;
+                this._explorerActive = true;
                 this.FormLoading = false;
                 AddinModule.CurrentInstance.ActivateExplorer();
             }
@@ -876,9 +876,9 @@ namespace Ralberen.TouchAndGestures
                 if (this.Deactivating == true && this.IsActive == false && this.ExplorerActive == false)
                     this.HideMe = true;
             }
-            catch (System.Exception e1)
+            catch (System.Exception ex)
             {
-                AddinModule.CurrentInstance.Logger.UnknownError(e1, true, "Ralberen.TouchAndGestures.TouchBall.TouchBall_Deactivate(): ");
+                AddinModule.CurrentInstance.Logger.UnknownError(ex, true, "Ralberen.TouchAndGestures.TouchBall.TouchBall_Deactivate(): ");
             }
         }
 
@@ -907,18 +907,18 @@ namespace Ralberen.TouchAndGestures
             {
                 // Keeps IsActive in step with visibility: a hidden form is never treated as
                 // active, and showing it marks it active.
-                if (this.IsActive1 != this.Visible)
+                if (this._isActive != this.Visible)
                     this.IsActive = this.Visible;
             }
-            catch (System.Exception e1)
+            catch (System.Exception ex)
             {
-                AddinModule.CurrentInstance.Logger.UnknownError(e1, true, "Ralberen.TouchAndGestures.TouchBall.TouchBall_VisibleChanged(): ");
+                AddinModule.CurrentInstance.Logger.UnknownError(ex, true, "Ralberen.TouchAndGestures.TouchBall.TouchBall_VisibleChanged(): ");
             }
         }
 
         #endregion
 
-        #region Private REtaped Methods
+        #region Private Timer Methods
 
         // Visibility timer to control minimizing/maximizing of the 
         // TouchBall form window
@@ -970,9 +970,9 @@ namespace Ralberen.TouchAndGestures
                     }
                 }
             }
-            catch (System.Exception e2)
+            catch (System.Exception ex)
             {
-                AddinModule.CurrentInstance.Logger.UnknownError(e2, true, "Ralberen.TouchAndGestures.TouchBall.ShowTimer_Tick(): ");
+                AddinModule.CurrentInstance.Logger.UnknownError(ex, true, "Ralberen.TouchAndGestures.TouchBall.ShowTimer_Tick(): ");
             }
         }
 
