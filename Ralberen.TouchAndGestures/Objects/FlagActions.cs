@@ -87,10 +87,10 @@ namespace Ralberen.TouchAndGestures.Objects
         internal static bool ClearFlag(Outlook.Selection currentSelection)
         {
             var returnValue = false;
-            bool IsGruop = false;
+            bool IsGroup = false;
 
-            // IsGruop is fixed to false above, so only the else branch below runs.
-            if (IsGruop)
+            // IsGroup is fixed to false above, so only the else branch below runs.
+            if (IsGroup)
             {
                 var ConversationSelection = currentSelection.GetSelection(OlSelectionContents.olConversationHeaders);
                 var Conversations = ConversationSelection.Count;
@@ -234,43 +234,42 @@ namespace Ralberen.TouchAndGestures.Objects
                     flagdate = Microsoft.VisualBasic.DateAndTime.DateAdd(Microsoft.VisualBasic.DateInterval.Day, daystoAdd, flagdate);
                     break;
             }
-            var mailItem = message;
             // Re-flags a completed message so that setting new dates revives the flag rather than
             // leaving it done.
-            if (mailItem.FlagStatus == OlFlagStatus.olFlagComplete)
+            if (message.FlagStatus == OlFlagStatus.olFlagComplete)
             {
-                mailItem.FlagStatus = OlFlagStatus.olFlagMarked;
+                message.FlagStatus = OlFlagStatus.olFlagMarked;
             }
 
             // Set the Start Date
             if (noFlagInfo == false)
-                mailItem.TaskStartDate = flagdate;
+                message.TaskStartDate = flagdate;
 
             // set the due date
             if (Microsoft.VisualBasic.DateAndTime.DatePart("y", flagduedate, Microsoft.VisualBasic.FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1) !=
                 1)
-                mailItem.TaskDueDate = flagduedate;
+                message.TaskDueDate = flagduedate;
 
             // set the start date
             if (Microsoft.VisualBasic.DateAndTime.DatePart("y", flagdate, Microsoft.VisualBasic.FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1) 
                 != 1)
-                mailItem.TaskStartDate = flagdate;
+                message.TaskStartDate = flagdate;
 
             // reminder settings
             if (!setReminder)
             {
-                mailItem.ReminderSet = false;
+                message.ReminderSet = false;
             }
             else
             {
-                mailItem.ReminderSet = true;
-                mailItem.ReminderTime = reminderTime;
+                message.ReminderSet = true;
+                message.ReminderTime = reminderTime;
             }
 
             // follow up text
             if ((message.Class == OlObjectClass.olMail))
             {
-                mailItem.FlagRequest = followupText;
+                message.FlagRequest = followupText;
             }
             else
             {
@@ -279,7 +278,7 @@ namespace Ralberen.TouchAndGestures.Objects
             try
             {
                 // A failed save is swallowed, and the method returns false.
-                mailItem.Save();
+                message.Save();
                 returnValue = true;
             }
             catch (Exception)

@@ -342,14 +342,7 @@ namespace Ralberen.TouchAndGestures.Objects
 
             if (CurrentSelection.Count == 1)
             {
-                if (currentfolder != null)
-                {
-                    result = CurrentSelection[1];
-                }
-                else
-                {
-                    result = CurrentSelection[1];
-                }
+                result = CurrentSelection[1];
             }
 
             return result;
@@ -358,13 +351,13 @@ namespace Ralberen.TouchAndGestures.Objects
         {
             // Toggles rather than sets: an unread message becomes read and a read one unread.
             // Nothing is saved here.
-            message.UnRead = ! (bool)message.UnRead;
+            message.UnRead = !message.UnRead;
         }
         internal static void MarkAsRead()
         {
             if (AddinModule.CurrentMailItem != null)
             {
-                AddinModule.CurrentMailItem.UnRead = !(bool)AddinModule.CurrentMailItem.UnRead;
+                AddinModule.CurrentMailItem.UnRead = !AddinModule.CurrentMailItem.UnRead;
             }
         }
         internal static bool MarkComplete()
