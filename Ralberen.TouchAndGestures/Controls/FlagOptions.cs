@@ -197,46 +197,44 @@ namespace Ralberen.TouchAndGestures.Controls
                 return;
             }
 
-            MailItem mailItem = message;
-
             //DueDate
             bool hasStartDate = false;
             // A completed item shows no due date. hasStartDate becomes true only for an open item
             // with a due date, and it decides whether the follow-up text and start date are passed
             // on below.
-            if (mailItem.TaskCompletedDate != NoDate)
+            if (message.TaskCompletedDate != NoDate)
             {
                 this.DateEditDueDate.EditValue = null;
             }
             else
             {
-                if (mailItem.TaskDueDate == NoDate)
+                if (message.TaskDueDate == NoDate)
                 {
                     this.DateEditDueDate.EditValue = null;
                 }
                 else
                 {
                     hasStartDate = true;
-                    this.DateEditDueDate.DateTime = mailItem.TaskDueDate;
+                    this.DateEditDueDate.DateTime = message.TaskDueDate;
                 }
             }
 
             //Reminder Time
-            this.chkReminderTime.Checked = mailItem.ReminderSet;
+            this.chkReminderTime.Checked = message.ReminderSet;
 
             // This must run after the checkbox is set. Checking it overwrites the reminder date
             // with CurrentDate, and only the lines below restore the message's own reminder.
-            if (mailItem.ReminderSet)
+            if (message.ReminderSet)
             {
-                if (mailItem.ReminderTime == NoDate)
+                if (message.ReminderTime == NoDate)
                 {
                     this.DateEditReminderDate.EditValue = null;
                     this.TimeEditReminder.EditValue = null;
                 }
                 else
                 {
-                    this.DateEditReminderDate.DateTime = mailItem.ReminderTime;
-                    this.TimeEditReminder.Time = mailItem.ReminderTime;
+                    this.DateEditReminderDate.DateTime = message.ReminderTime;
+                    this.TimeEditReminder.Time = message.ReminderTime;
                 }
             }
             else
@@ -249,7 +247,7 @@ namespace Ralberen.TouchAndGestures.Controls
             string followUp = "";
             if (message.Class == OlObjectClass.olMail) //mail item
             {
-                followUp = mailItem.FlagRequest;
+                followUp = message.FlagRequest;
             }
             else //other items
             {
@@ -275,13 +273,13 @@ namespace Ralberen.TouchAndGestures.Controls
 
             if (hasStartDate)
             {
-                if (mailItem.TaskStartDate != NoDate)
+                if (message.TaskStartDate != NoDate)
                 {
                     if (this.SetCalendarDate != null)
                     {
                         // The start date is sent as both the focused and the selected calendar
                         // date.
-                        this.SetCalendarDate(mailItem.TaskStartDate, mailItem.TaskStartDate);
+                        this.SetCalendarDate(message.TaskStartDate, message.TaskStartDate);
                     }
                 }
             }
