@@ -813,6 +813,7 @@ namespace Ralberen.TouchAndGestures {
                         // Only the COMAddIn wrapper is released here. Its Object, if it was added
                         // to LoadedSisterAddins, stays alive until the ribbon is built.
                         Ralberen.Utilities.Functions.Kill(addIn);
+                        addIn = null;
                     }
                     catch (Exception exception)
                     {
@@ -930,6 +931,7 @@ namespace Ralberen.TouchAndGestures {
                     MessageBox.Show(null, "The support email could not be sent.", "Support Email Not Sent", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 }
             }
+            outlookMsg = null;
         }
 
         private void ShowSettings()
@@ -954,6 +956,7 @@ namespace Ralberen.TouchAndGestures {
             settings.ShowDialog();
             // ShowDialog does not dispose the form, so it is disposed explicitly afterwards.
             settings.Dispose();
+            settings = null;
             // Pressing the toggle and calling ToggleTouchBall builds a fresh TouchBall, so it
             // starts with whatever the dialog changed.
             if (touchBallWasOpen)
